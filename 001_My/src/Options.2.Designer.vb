@@ -1,0 +1,56 @@
+Partial Class Options
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents lCls As System.Windows.Forms.Label
+    Friend WithEvents p As System.Windows.Forms.Panel
+    Friend WithEvents lLabels As System.Windows.Forms.Label
+    Friend WithEvents nudFSL As System.Windows.Forms.NumericUpDown
+    Friend WithEvents cbFNL As System.Windows.Forms.ComboBox
+    Friend WithEvents lFS As System.Windows.Forms.Label
+    Friend WithEvents lFN As System.Windows.Forms.Label
+    Friend WithEvents lBC As System.Windows.Forms.Label
+    Friend WithEvents lC14 As System.Windows.Forms.Label
+    Friend WithEvents lC13 As System.Windows.Forms.Label
+    Friend WithEvents lC12 As System.Windows.Forms.Label
+    Friend WithEvents lC11 As System.Windows.Forms.Label
+    Friend WithEvents lC10 As System.Windows.Forms.Label
+    Friend WithEvents lC9 As System.Windows.Forms.Label
+    Friend WithEvents lC8 As System.Windows.Forms.Label
+    Friend WithEvents lLTCustColor As System.Windows.Forms.Label
+    Friend WithEvents llSelColorLT As System.Windows.Forms.LinkLabel
+    Friend WithEvents lC7 As System.Windows.Forms.Label
+    Friend WithEvents lC6 As System.Windows.Forms.Label
+    Friend WithEvents lC5 As System.Windows.Forms.Label
+    Friend WithEvents lC4 As System.Windows.Forms.Label
+    Friend WithEvents lC3 As System.Windows.Forms.Label
+    Friend WithEvents lC2 As System.Windows.Forms.Label
+    Friend WithEvents lC1 As System.Windows.Forms.Label
+    Friend WithEvents lTextColor As System.Windows.Forms.Label
+    Friend WithEvents lLBC14 As System.Windows.Forms.Label
+    Friend WithEvents lLBC13 As System.Windows.Forms.Label
+    Friend WithEvents lLBC12 As System.Windows.Forms.Label
+    Friend WithEvents lLBC11 As System.Windows.Forms.Label
+    Friend WithEvents lLBC10 As System.Windows.Forms.Label
+    Friend WithEvents lLBC9 As System.Windows.Forms.Label
+    Friend WithEvents lLBC8 As System.Windows.Forms.Label
+    Friend WithEvents lLBCustColor As System.Windows.Forms.Label
+    Friend WithEvents llSelColorLB As System.Windows.Forms.LinkLabel
+    Friend WithEvents lLBC7 As System.Windows.Forms.Label
+    Friend WithEvents lLBC6 As System.Windows.Forms.Label
+    Friend WithEvents lLBC5 As System.Windows.Forms.Label
+    Friend WithEvents lLBC4 As System.Windows.Forms.Label
+    Friend WithEvents lLBC3 As System.Windows.Forms.Label
+    Friend WithEvents lLBC2 As System.Windows.Forms.Label
+    Friend WithEvents lLBC1 As System.Windows.Forms.Label
+    Friend WithEvents lPreL As System.Windows.Forms.Label
+    Friend WithEvents lLPreview As System.Windows.Forms.Label
+    Friend WithEvents lEvents As System.Windows.Forms.Label
+    Friend WithEvents pE As System.Windows.Forms.Panel
+    Friend WithEvents lBCE As System.Windows.Forms.Label
+    Friend WithEvents lEBC14 As System.Windows.Forms.Label
+    Friend WithEvents lETC14 As System.Windows.Forms.Label
+    Friend WithEvents lEBC13 As System.Windows.Forms.Label
+    Friend WithEvents lETC13 As System.Windows.Forms.Label
+    Friend WithEvents lEBC12 As System.Windows.Forms.Label
+    Friend WithEvents lETC12 As System.Windows.Forms.Label
+End Class

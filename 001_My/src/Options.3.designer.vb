@@ -1,0 +1,57 @@
+Partial Class Options
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents lEBC11 As System.Windows.Forms.Label
+    Friend WithEvents lETC11 As System.Windows.Forms.Label
+    Friend WithEvents lEBC10 As System.Windows.Forms.Label
+    Friend WithEvents lEBC9 As System.Windows.Forms.Label
+    Friend WithEvents lETC10 As System.Windows.Forms.Label
+    Friend WithEvents lEBC8 As System.Windows.Forms.Label
+    Friend WithEvents lETC9 As System.Windows.Forms.Label
+    Friend WithEvents lEBCustColor As System.Windows.Forms.Label
+    Friend WithEvents lETC8 As System.Windows.Forms.Label
+    Friend WithEvents llSelColorEB As System.Windows.Forms.LinkLabel
+    Friend WithEvents lETCustColor As System.Windows.Forms.Label
+    Friend WithEvents lEBC7 As System.Windows.Forms.Label
+    Friend WithEvents llSelColorET As System.Windows.Forms.LinkLabel
+    Friend WithEvents lEBC6 As System.Windows.Forms.Label
+    Friend WithEvents lETC7 As System.Windows.Forms.Label
+    Friend WithEvents lEBC5 As System.Windows.Forms.Label
+    Friend WithEvents lETC6 As System.Windows.Forms.Label
+    Friend WithEvents lEBC4 As System.Windows.Forms.Label
+    Friend WithEvents lETC5 As System.Windows.Forms.Label
+    Friend WithEvents lEBC3 As System.Windows.Forms.Label
+    Friend WithEvents lETC4 As System.Windows.Forms.Label
+    Friend WithEvents lEBC2 As System.Windows.Forms.Label
+    Friend WithEvents lETC3 As System.Windows.Forms.Label
+    Friend WithEvents lEBC1 As System.Windows.Forms.Label
+    Friend WithEvents lETC2 As System.Windows.Forms.Label
+    Friend WithEvents lETC1 As System.Windows.Forms.Label
+    Friend WithEvents lTC As System.Windows.Forms.Label
+    Friend WithEvents nudFSE As System.Windows.Forms.NumericUpDown
+    Friend WithEvents cbFNE As System.Windows.Forms.ComboBox
+    Friend WithEvents lFSE As System.Windows.Forms.Label
+    Friend WithEvents lFNE As System.Windows.Forms.Label
+    Friend WithEvents cbSeconds As System.Windows.Forms.CheckBox
+    Friend WithEvents cbMins As System.Windows.Forms.CheckBox
+    Friend WithEvents cbHours As System.Windows.Forms.CheckBox
+    Friend WithEvents cbDays As System.Windows.Forms.CheckBox
+    Friend WithEvents cbWeeks As System.Windows.Forms.CheckBox
+    Friend WithEvents cbMonths As System.Windows.Forms.CheckBox
+    Friend WithEvents cbYears As System.Windows.Forms.CheckBox
+    Friend WithEvents lDisp As System.Windows.Forms.Label
+    Friend WithEvents pEPreview As System.Windows.Forms.Panel
+    Friend WithEvents lSplittor As System.Windows.Forms.Label
+    Friend WithEvents lTime As System.Windows.Forms.Label
+    Friend WithEvents lEventP As System.Windows.Forms.Label
+    Friend WithEvents lDate As System.Windows.Forms.Label
+    Friend WithEvents lPreview As System.Windows.Forms.Label
+    Friend WithEvents lCountsSettings As System.Windows.Forms.Label
+    Friend WithEvents pCS As System.Windows.Forms.Panel
+    Friend WithEvents lRef As System.Windows.Forms.Label
+    Friend WithEvents nudRef As System.Windows.Forms.NumericUpDown
+    Friend WithEvents nudMi As System.Windows.Forms.NumericUpDown
+    Friend WithEvents lMin As System.Windows.Forms.Label
+    Friend WithEvents nudH As System.Windows.Forms.NumericUpDown
+    Friend WithEvents lHour As System.Windows.Forms.Label
+End Class
