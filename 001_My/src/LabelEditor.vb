@@ -259,7 +259,7 @@ Public Class LabelEditor
         End If
 
         REM setta font name_t_size e style di default
-        Dim odt As MySettings = My.Settings
+        Dim odt As My.MySettings = My.Settings
 
         REM carica i parametri predefiniti dell'applicazione
         '----------------------------------------------------

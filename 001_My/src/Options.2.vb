@@ -172,7 +172,7 @@ Partial Public Class Options
         ms.minutes = CInt(nudMi.Value)                 'up to minute
         ' Saved before the timers are updated, so the intervals read the values just written.
         My.Settings.Save()
-        MsgBox(SelfService.Obbera("save_succ"), MsgBoxStyle.Information)
+        MsgBox(SelfService.Nosa("save_succ"), MsgBoxStyle.Information)
         ' Refresh is stored in seconds and Interval is in milliseconds, e.g. 5 gives 5000.
         ' Timer.Interval rejects 0, so nudRef has to stay at 1 or more.
         Main.t.Interval = My.Settings.refresh * 1000
@@ -311,7 +311,7 @@ Partial Public Class Options
         ' At least one time unit must stay checked. Re-checking the sender raises CheckedChanged
         ' again, and that pass reaches DispElements.
         If Not cbYears.Checked AndAlso Not cbMonths.Checked AndAlso Not cbWeeks.Checked AndAlso Not cbDays.Checked AndAlso Not cbHours.Checked AndAlso Not cbMins.Checked AndAlso Not cbSeconds.Checked Then
-            MsgBox(SelfService.Obbera("check_one"), MsgBoxStyle.Information)
+            MsgBox(SelfService.Nosa("check_one"), MsgBoxStyle.Information)
             DirectCast(sender, CheckBox).Checked = True
             Exit Sub
         End If

@@ -59,7 +59,7 @@ Public Class TDateTime
         For i As Integer = 1 To dim1
             If ws = Weekday(DateSerial(Year(dat), Month(dat), i), FirstDayOfWeek.Sunday) Then
                 tot += 1
-                If i = Day(dat) Then seq = tot
+                If i = DateAndTime.Day(dat) Then seq = tot
             End If
         Next
         If tot = seq Then

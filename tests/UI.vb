@@ -1,0 +1,87 @@
+Imports System.Collections.Concurrent
+Imports System.Threading
+
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>
+''' Runs test bodies on one thread that lives as long as the run, as the program's forms, their
+''' default instances and timers belong to the thread that made them.
+''' </summary>
+Public Module UI
+    Private ReadOnly work As New BlockingCollection(Of Action)
+    Private ReadOnly thread As Thread = StartThread()
+
+    Private Function StartThread() As Thread
+        Dim th As New Thread(Sub()
+                                 For Each a As Action In work.GetConsumingEnumerable()
+                                     a()
+                                 Next
+                             End Sub)
+        th.IsBackground = True
+        th.SetApartmentState(ApartmentState.STA)
+        th.Start()
+        Return th
+    End Function
+
+    Public Sub Run(ByVal body As Action)
+        Dim failure As Exception = Nothing
+        Using done As New ManualResetEventSlim
+            work.Add(Sub()
+                         Try
+                             body()
+                         Catch ex As Exception
+                             failure = ex
+                         Finally
+                             For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+                                 f.Close()
+                             Next
+                             done.Set()
+                         End Try
+                     End Sub)
+            done.Wait()
+        End Using
+        If failure IsNot Nothing Then Throw New Exception(failure.Message, failure)
+    End Sub
+
+    ''' <summary>Lets the message loop run for the given time.</summary>
+    Public Sub Pump(ByVal ms As Integer)
+        Dim until As Date = Now.AddMilliseconds(ms)
+        Do While Now < until
+            Application.DoEvents()
+            Thread.Sleep(10)
+        Loop
+    End Sub
+
+    ''' <summary>
+    ''' Answers the next dialog (a message box or an input box, which are forms here) by typing
+    ''' text into its box, if any, and clicking the button with the given caption. The texts of
+    ''' the dialogs seen are kept in Seen.
+    ''' </summary>
+    Public ReadOnly Seen As New List(Of String)
+
+    Public Sub Answer(ByVal button As String, Optional ByVal text As String = Nothing)
+        Dim tm As New Windows.Forms.Timer With {.Interval = 50}
+        Dim known As New HashSet(Of Form)(Application.OpenForms.Cast(Of Form))
+        AddHandler tm.Tick, Sub()
+                                For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+                                    If known.Contains(f) OrElse Not f.Visible Then Continue For
+                                    Dim all As List(Of Control) = Flatten(f)
+                                    Seen.Add(String.Join(" ", all.OfType(Of Label).Select(Function(l) l.Text)))
+                                    If text IsNot Nothing Then all.OfType(Of TextBox).First().Text = text
+                                    tm.Stop()
+                                    all.OfType(Of Button).First(Function(b) b.Text.Replace("&", "") = button).PerformClick()
+                                    Exit Sub
+                                Next
+                            End Sub
+        tm.Start()
+    End Sub
+
+    Public Function Flatten(ByVal c As Control) As List(Of Control)
+        Dim l As New List(Of Control)
+        For Each ch As Control In c.Controls
+            l.Add(ch)
+            l.AddRange(Flatten(ch))
+        Next
+        Return l
+    End Function
+End Module
