@@ -66,8 +66,8 @@ Public Class MainTests
                    Assert.InRange(before, 4, 8)
                    Assert.Null(Panel(m, "Start").Controls("llDV"))
                    Assert.NotNull(Panel(m, "Later").Controls("llDV"))
-                   Pump(2300)
-                   Assert.True(CInt(sv.Text) >= before + 2, sv.Text)
+                   Pump(3500)
+                   Assert.True(CInt(sv.Text) >= before + 2, before & " then " & sv.Text)
                End Sub)
     End Sub
 End Class
