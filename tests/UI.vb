@@ -53,27 +53,36 @@ Public Module UI
     End Sub
 
     ''' <summary>
-    ''' Answers the next dialog (a message box or an input box, which are forms here) by typing
-    ''' text into its box, if any, and clicking the button with the given caption. The texts of
-    ''' the dialogs seen are kept in Seen.
+    ''' Runs act on the next form that opens: a dialog, or a message or input box, which are forms
+    ''' here too.
     ''' </summary>
-    Public ReadOnly Seen As New List(Of String)
-
-    Public Sub Answer(ByVal button As String, Optional ByVal text As String = Nothing)
-        Dim tm As New Windows.Forms.Timer With {.Interval = 50}
+    Public Sub OnNextForm(ByVal act As Action(Of Form))
         Dim known As New HashSet(Of Form)(Application.OpenForms.Cast(Of Form))
+        Dim tm As New Windows.Forms.Timer With {.Interval = 50}
         AddHandler tm.Tick, Sub()
-                                For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
-                                    If known.Contains(f) OrElse Not f.Visible Then Continue For
-                                    Dim all As List(Of Control) = Flatten(f)
-                                    Seen.Add(String.Join(" ", all.OfType(Of Label).Select(Function(l) l.Text)))
-                                    If text IsNot Nothing Then all.OfType(Of TextBox).First().Text = text
-                                    tm.Stop()
-                                    all.OfType(Of Button).First(Function(b) b.Text.Replace("&", "") = button).PerformClick()
-                                    Exit Sub
-                                Next
+                                Dim f As Form = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(o) Not known.Contains(o) AndAlso o.Visible)
+                                If f Is Nothing Then Exit Sub
+                                tm.Stop()
+                                act(f)
                             End Sub
         tm.Start()
+    End Sub
+
+    ''' <summary>The messages of the boxes answered.</summary>
+    Public ReadOnly Seen As New List(Of String)
+
+    ''' <summary>
+    ''' Answers the next message or input box: types text into its box, if given, and clicks the
+    ''' button with this caption.
+    ''' </summary>
+    Public Sub Answer(ByVal button As String, Optional ByVal text As String = Nothing)
+        OnNextForm(Sub(f)
+                       Dim all As List(Of Control) = Flatten(f)
+                       Dim msg As Reflection.FieldInfo = f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+                       Seen.Add(If(msg Is Nothing, String.Join(" ", all.OfType(Of Label).Select(Function(l) l.Text)), CStr(msg.GetValue(f))))
+                       If text IsNot Nothing Then all.OfType(Of TextBox).First().Text = text
+                       all.OfType(Of Button).First(Function(b) b.Text.Replace("&", "") = button).PerformClick()
+                   End Sub)
     End Sub
 
     Public Function Flatten(ByVal c As Control) As List(Of Control)
