@@ -35,6 +35,7 @@ Public Module UI
                              For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
                                  f.Close()
                              Next
+                             pending.Clear()
                              done.Set()
                          End Try
                      End Sub)
@@ -52,35 +53,43 @@ Public Module UI
         Loop
     End Sub
 
+    Private ReadOnly pending As New Queue(Of Action(Of Form))
+    Private ReadOnly handled As New HashSet(Of Form)
+    Private watch As Windows.Forms.Timer
+
     ''' <summary>
-    ''' Runs act on the next form that opens: a dialog, or a message or input box, which are forms
-    ''' here too.
+    ''' Runs act on the next form that opens: a dialog, or a message, input or file box, which are
+    ''' forms here too. Acts queued together take the forms in the order they open.
     ''' </summary>
     Public Sub OnNextForm(ByVal act As Action(Of Form))
-        Dim known As New HashSet(Of Form)(Application.OpenForms.Cast(Of Form))
-        Dim tm As New Windows.Forms.Timer With {.Interval = 50}
-        AddHandler tm.Tick, Sub()
-                                Dim f As Form = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(o) Not known.Contains(o) AndAlso o.Visible)
-                                If f Is Nothing Then Exit Sub
-                                tm.Stop()
-                                act(f)
-                            End Sub
-        tm.Start()
+        If pending.Count = 0 Then handled.UnionWith(Application.OpenForms.Cast(Of Form))
+        pending.Enqueue(act)
+        If watch Is Nothing Then
+            watch = New Windows.Forms.Timer With {.Interval = 50}
+            AddHandler watch.Tick, Sub()
+                                       If pending.Count = 0 Then Exit Sub
+                                       Dim f As Form = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(o) Not handled.Contains(o) AndAlso o.Visible)
+                                       If f Is Nothing Then Exit Sub
+                                       handled.Add(f)
+                                       pending.Dequeue()(f)
+                                   End Sub
+            watch.Start()
+        End If
     End Sub
 
     ''' <summary>The messages of the boxes answered.</summary>
     Public ReadOnly Seen As New List(Of String)
 
     ''' <summary>
-    ''' Answers the next message or input box: types text into its box, if given, and clicks the
-    ''' button with this caption.
+    ''' Answers the next message, input or file box: types text into its box, if given, and clicks
+    ''' the button with this caption.
     ''' </summary>
     Public Sub Answer(ByVal button As String, Optional ByVal text As String = Nothing)
         OnNextForm(Sub(f)
                        Dim all As List(Of Control) = Flatten(f)
                        Dim msg As Reflection.FieldInfo = f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
                        Seen.Add(If(msg Is Nothing, String.Join(" ", all.OfType(Of Label).Select(Function(l) l.Text)), CStr(msg.GetValue(f))))
-                       If text IsNot Nothing Then all.OfType(Of TextBox).First().Text = text
+                       If text IsNot Nothing Then all.First(Function(c) TypeOf c Is TextBox OrElse TypeOf c Is ComboBox AndAlso CType(c, ComboBox).DropDownStyle = ComboBoxStyle.DropDown).Text = text
                        all.OfType(Of Button).First(Function(b) b.Text.Replace("&", "") = button).PerformClick()
                    End Sub)
     End Sub
