@@ -55,26 +55,27 @@ Public Module UI
 
     Private ReadOnly pending As New Queue(Of Action(Of Form))
     Private ReadOnly handled As New HashSet(Of Form)
-    Private watch As Windows.Forms.Timer
 
     ''' <summary>
     ''' Runs act on the next form that opens: a dialog, or a message, input or file box, which are
-    ''' forms here too. Acts queued together take the forms in the order they open.
+    ''' forms here too. Acts queued together take the forms in the order they open; each has a
+    ''' timer of its own, so an act may wait for a box that it opens itself.
     ''' </summary>
     Public Sub OnNextForm(ByVal act As Action(Of Form))
         If pending.Count = 0 Then handled.UnionWith(Application.OpenForms.Cast(Of Form))
         pending.Enqueue(act)
-        If watch Is Nothing Then
-            watch = New Windows.Forms.Timer With {.Interval = 50}
-            AddHandler watch.Tick, Sub()
-                                       If pending.Count = 0 Then Exit Sub
-                                       Dim f As Form = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(o) Not handled.Contains(o) AndAlso o.Visible)
-                                       If f Is Nothing Then Exit Sub
-                                       handled.Add(f)
-                                       pending.Dequeue()(f)
-                                   End Sub
-            watch.Start()
-        End If
+        Dim tm As New Windows.Forms.Timer With {.Interval = 50}
+        AddHandler tm.Tick, Sub()
+                                If Not pending.Contains(act) Then tm.Stop() : Exit Sub
+                                If pending.Peek() IsNot act Then Exit Sub
+                                Dim f As Form = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(o) Not handled.Contains(o) AndAlso o.Visible)
+                                If f Is Nothing Then Exit Sub
+                                tm.Stop()
+                                handled.Add(f)
+                                pending.Dequeue()
+                                act(f)
+                            End Sub
+        tm.Start()
     End Sub
 
     ''' <summary>The messages of the boxes answered.</summary>
