@@ -341,7 +341,7 @@ jumpfrom:
             RaiseEvent Progress(3, "Sending mail header...")
 
             headerContent = ""
-            If theMail.ReplyTo.Address.Length() > 0 Then
+            If theMail.ReplyTo IsNot Nothing AndAlso theMail.ReplyTo.Address.Length() > 0 Then
                 ' Display names are sent as UTF-8 B-encoded words, and the User part is used when
                 ' the display name is blank. "Ann" becomes "=?UTF-8?B?QW5u?=".
                 headerContent = "Reply-To: " & Chr(34) & "=?UTF-8?B?" & Convert.ToBase64String(Encoding.UTF8.GetBytes(IIf(theMail.ReplyTo.DisplayName.Trim().Length() < 1, theMail.ReplyTo.User, theMail.ReplyTo.DisplayName).ToString())) & "?=" & Chr(34) & " <" & theMail.ReplyTo.Address & ">" & vbCrLf
@@ -403,7 +403,7 @@ jumpfrom:
             headerContent = "X-CompanyURL: https://www.vendor.example/" & vbCrLf
             SendData(headerContent)
             If theMail.Receipt = True Then
-                If theMail.ReceiptReceiver.Address.Trim().Length() = 0 Then
+                If theMail.ReceiptReceiver Is Nothing OrElse theMail.ReceiptReceiver.Address.Trim().Length() = 0 Then
                     headerContent = "Disposition-Notification-To: " & Chr(34) & "=?UTF-8?B?" & Convert.ToBase64String(Encoding.UTF8.GetBytes(IIf(theMail.From.DisplayName.Trim().Length() < 1, theMail.From.User, theMail.From.DisplayName).ToString())) & "?=" & Chr(34) & " <" & theMail.From.Address & ">" & vbCrLf
                 Else
                     headerContent = "Disposition-Notification-To: " & Chr(34) & "=?UTF-8?B?" & Convert.ToBase64String(Encoding.UTF8.GetBytes(IIf(theMail.ReceiptReceiver.DisplayName.Trim().Length() < 1, theMail.ReceiptReceiver.User, theMail.ReceiptReceiver.DisplayName).ToString())) & "?=" & Chr(34) & " <" & theMail.ReceiptReceiver.Address & ">" & vbCrLf
