@@ -31,7 +31,9 @@ Public Class MainTests
     Public Shared Function StartFresh() As Main
         Dim f As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData), EFN, "data.xml")
         If File.Exists(f) Then File.Delete(f)
-        Global.My.Settings.Reset()
+        Dim settings As String = Configuration.ConfigurationManager.OpenExeConfiguration(Configuration.ConfigurationUserLevel.PerUserRoamingAndLocal).FilePath
+        If File.Exists(settings) Then File.Delete(settings)
+        Global.My.Settings.Reload()
         Dim m As Main = Global.My.MyProject.Forms.Main
         m.Show()
         Pump(100)
@@ -53,7 +55,9 @@ Public Class MainTests
                    Assert.True(File.Exists(dataFile))
                    Assert.Equal(New List(Of String) From {"My events"}, Strip(m))
                    Assert.Equal("My events", currentLabel)
+                   Global.My.Settings.Reload()
                    Assert.Equal(1, Global.My.Settings.refresh)
+                   Assert.Equal("http://vendor.example/date-time-counter/latestver.txt", Global.My.Settings.u_ver)
 
                    Dim recent As String = Format(Now.AddSeconds(-5), "yyyy-MM-dd HH:mm:ss")
                    WriteData("Home>Party@2000-01-01 00:00:00@|Y|D|HL|", "Work>Start@" & recent & "@|S|VL|;Later@2100-01-01 00:00:00@|D|")
