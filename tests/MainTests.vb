@@ -31,8 +31,11 @@ Public Class MainTests
     Public Shared Function StartFresh() As Main
         Dim f As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData), EFN, "data.xml")
         If File.Exists(f) Then File.Delete(f)
-        Dim settings As String = Configuration.ConfigurationManager.OpenExeConfiguration(Configuration.ConfigurationUserLevel.PerUserRoamingAndLocal).FilePath
-        If File.Exists(settings) Then File.Delete(settings)
+        ' tests/run gives the run a data folder of its own, where the settings file lies.
+        Dim data As String = Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData)
+        For Each settings As String In If(Directory.Exists(data), Directory.GetFiles(data, "user.config", SearchOption.AllDirectories), {})
+            File.Delete(settings)
+        Next
         Global.My.Settings.Reload()
         Dim m As Main = Global.My.MyProject.Forms.Main
         m.Show()

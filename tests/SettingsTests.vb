@@ -140,7 +140,8 @@ Public Class SettingsTests
                    Answer("OK")
                    Dim addresses() As String = Opened(Sub() m.tsmiUpdate.PerformClick())
                    Assert.Equal(Nosa("new_ver_found"), Seen.Last())
-                   Assert.Equal({Global.My.Settings.u_updates, Global.My.Settings.u_installer}, addresses)
+                   ' The two addresses open side by side, so they may be logged in either order.
+                   Assert.Equal({Global.My.Settings.u_installer, Global.My.Settings.u_updates}.OrderBy(Function(a) a), addresses.OrderBy(Function(a) a))
                End Sub)
     End Sub
 End Class

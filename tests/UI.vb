@@ -25,13 +25,17 @@ Public Module UI
 
     Public Sub Run(ByVal body As Action)
         Dim failure As Exception = Nothing
+        ' An error in an event handler is the test's failure, not a box that waits for an answer.
+        Dim onError As ThreadExceptionEventHandler = Sub(sender, e) failure = e.Exception
         Using done As New ManualResetEventSlim
             work.Add(Sub()
                          Try
+                             AddHandler Application.ThreadException, onError
                              body()
                          Catch ex As Exception
                              failure = ex
                          Finally
+                             RemoveHandler Application.ThreadException, onError
                              For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
                                  f.Close()
                              Next
@@ -39,7 +43,8 @@ Public Module UI
                              done.Set()
                          End Try
                      End Sub)
-            done.Wait()
+            ' A box that nobody answers would hold the thread: the test fails instead of waiting.
+            If Not done.Wait(TimeSpan.FromSeconds(90)) Then Throw New TimeoutException("The test did not finish; a dialog may wait for an answer.")
         End Using
         If failure IsNot Nothing Then Throw New Exception(failure.Message, failure)
     End Sub
