@@ -7,10 +7,6 @@ Imports Tests.MainTests
 
 Public Class SettingsTests
 
-    Private Shared Sub Click(ByVal c As Control)
-        GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(c, {EventArgs.Empty})
-    End Sub
-
     ''' <summary>Reads what the explorer stand-in was asked to open after act.</summary>
     Private Shared Function Opened(ByVal act As Action) As String()
         Dim log As String = Path.GetTempFileName()

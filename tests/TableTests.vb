@@ -15,11 +15,6 @@ Public Class TableTests
         Return tv
     End Function
 
-    ''' <summary>The table's buttons are labels: this raises their Click as a mouse click does.</summary>
-    Private Shared Sub Click(ByVal c As Control)
-        GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(c, {EventArgs.Empty})
-    End Sub
-
     Private Shared Sub ColumnClick(ByVal tv As TableView, ByVal col As Integer)
         GetType(ListView).GetMethod("OnColumnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(tv.tlv, {New ColumnClickEventArgs(col)})
     End Sub

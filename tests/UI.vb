@@ -100,6 +100,11 @@ Public Module UI
                    End Sub)
     End Sub
 
+    ''' <summary>Raises a control's Click as a mouse click does (labels and pictures have no PerformClick).</summary>
+    Public Sub Click(ByVal c As Control)
+        GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(c, {EventArgs.Empty})
+    End Sub
+
     Public Function Flatten(ByVal c As Control) As List(Of Control)
         Dim l As New List(Of Control)
         For Each ch As Control In c.Controls
