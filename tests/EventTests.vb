@@ -58,6 +58,27 @@ Public Class EventTests
     End Sub
 
     <Fact>
+    Public Sub SaveAndAddLoadsTheDefaultDisplay()
+        UI.Run(Sub()
+                   Dim m As Main = StartFresh()
+                   Global.My.Settings.e_display = "|D|"
+                   WriteData("Home>Party@2000-01-01 00:00:00@|Y|")
+                   m.LoadLabels()
+                   m.SelectLabel("Home")
+                   Seen.Clear()
+                   OnNextForm(Sub(f)
+                                  Dim ee As EventEditor = f
+                                  Answer("OK")
+                                  ee.bSA.PerformClick()
+                                  Assert.Equal({False, True}, {ee.cbYears.Checked, ee.cbDays.Checked})
+                                  ee.Close()
+                              End Sub)
+                   ContextClick(m, "Party", m.tsmiEdit)
+                   Assert.Empty(Seen)
+               End Sub)
+    End Sub
+
+    <Fact>
     Public Sub FullScreenShowsTheEventAndTicks()
         UI.Run(Sub()
                    Dim m As Main = StartFresh()

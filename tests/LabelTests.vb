@@ -52,6 +52,30 @@ Public Class LabelTests
     End Sub
 
     <Fact>
+    Public Sub NewLabelIntoAFileWithNoneOrThatDoesNotLoad()
+        UI.Run(Sub()
+                   Dim m As Main = StartFresh()
+                   WriteData()
+                   m.LoadLabels()
+                   Edit("Trips")
+                   m.tsmiNewLabel.PerformClick()
+                   Assert.Equal({"L1:Trips"}, XDocument.Load(dataFile).Root.Elements().Select(Function(x) x.Name.LocalName & ":" & x.@text))
+
+                   File.WriteAllText(dataFile, "not xml")
+                   Seen.Clear()
+                   OnNextForm(Sub(f)
+                                  Answer("OK")
+                                  CType(f, LabelEditor).bSave.PerformClick()
+                                  Assert.True(f.Visible)
+                                  f.Close()
+                              End Sub)
+                   m.tsmiNewLabel.PerformClick()
+                   Assert.Single(Seen)
+                   Assert.Equal("not xml", File.ReadAllText(dataFile))
+               End Sub)
+    End Sub
+
+    <Fact>
     Public Sub EditorAndManagerRefuseBadLabels()
         UI.Run(Sub()
                    Dim m As Main = StartFresh()

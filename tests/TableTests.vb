@@ -81,12 +81,16 @@ Public Class TableTests
                    Dim header As String = String.Join(",", tv.tlv.Columns.Cast(Of ColumnHeader).Take(11).Select(Function(c) c.Text))
                    Dim rows = tv.tlv.Items.Cast(Of ListViewItem).Select(Function(i) i.SubItems.Cast(Of ListViewItem.ListViewSubItem).Take(4).Select(Function(s) s.Text).ToArray()).ToList()
 
-                   For Each f As String In {"e.csv", "e.txt", "e.lst", "e.xlsx"}
+                   Directory.CreateDirectory(Path.Combine(dir, "d.csv"))
+                   Seen.Clear()
+                   For Each f As String In {"e.csv", "e.txt", "e.lst", "e.xlsx", "d.csv"}
                        Answer("Save", Path.Combine(dir, f))
                        If f = "e.lst" Then Answer("OK", " | ")
                        Answer("OK")
                        Click(tv.lExport)
                    Next
+                   ' A file that can't be written is no success.
+                   Assert.Equal({Nosa("exported_events"), Nosa("exported_events"), Nosa("exported_events"), Nosa("exported_events")}, Seen.Where(Function(s) s = Nosa("exported_events")))
 
                    Dim csv() As String = File.ReadAllLines(Path.Combine(dir, "e.csv"))
                    Assert.Equal("""" & header.Replace(",", """,""") & """", """" & csv(0).Replace(",", """,""") & """")

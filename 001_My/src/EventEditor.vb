@@ -51,9 +51,11 @@ Public Class EventEditor
         cbFN.Items.Clear()
         ' The font list is filled before InitInter because cbFN is a drop-down list, and setting
         ' its Text selects only an item already in the list.
-        For Each ff As FontFamily In (New System.Drawing.Text.InstalledFontCollection).Families
+        Dim ifc As New System.Drawing.Text.InstalledFontCollection
+        For Each ff As FontFamily In ifc.Families
             cbFN.Items.Add(ff.Name)
         Next
+        ifc.Dispose()
         InitInter()
         LoadLangText()
         ' The refresh setting is in seconds, and the timer interval is in milliseconds.
@@ -465,6 +467,9 @@ Public Class EventEditor
             Dim findcolor As Boolean
             Dim tc As Integer
             If xn Is Nothing Then tc = .e_tcolor Else tc = CInt(xn.Attributes("tcolor").Value)
+            ' The marks of the event loaded before are cleared first.
+            For Each c As Control In pTextColor.Controls : CType(c, Label).BorderStyle = BorderStyle.None : Next
+            lCustColorFore.BorderStyle = BorderStyle.None
             For Each c As Control In pTextColor.Controls
                 ' Marks the preset swatch whose ARGB equals the saved colour. The cast assumes the
                 ' panel holds only labels.
@@ -478,11 +483,16 @@ Public Class EventEditor
             findcolor = False
             Dim bc As Integer
             If xn Is Nothing Then bc = .e_bcolor Else bc = CInt(xn.Attributes("bgcolor").Value)
+            For Each c As Control In pBackColor.Controls : CType(c, Label).BorderStyle = BorderStyle.None : Next
+            lCustColorBack.BorderStyle = BorderStyle.None
             For Each c As Control In pBackColor.Controls
                 If CInt(c.BackColor.ToArgb) = bc Then CType(c, Label).BorderStyle = BorderStyle.Fixed3D : findcolor = True : Exit For
             Next
             If findcolor = False Then lCustColorBack.BackColor = Color.FromArgb(bc) : lCustColorBack.BorderStyle = BorderStyle.Fixed3D
             pEPreview.BackColor = Color.FromArgb(bc)
+            ' Seconds are checked first, so clearing the units of the event loaded before never
+            ' leaves none checked; the line below gives seconds the new display's value.
+            cbSeconds.Checked = True
             cbYears.Checked = edisp.Contains("|Y|")
             cbMonths.Checked = edisp.Contains("|Mo|")
             cbWeeks.Checked = edisp.Contains("|W|")

@@ -149,9 +149,11 @@ Public Class LabelEditor
         cbFNL.Items.Clear()
         ' Font names must be loaded before InitInter sets cbFNL.Text. cbFNL is a DropDownList, so
         ' Text can only select a name already in the list.
-        For Each family As FontFamily In New System.Drawing.Text.InstalledFontCollection().Families
+        Dim ifc As New System.Drawing.Text.InstalledFontCollection()
+        For Each family As FontFamily In ifc.Families
             cbFNL.Items.Add(family.Name)
         Next
+        ifc.Dispose()
 
         REM ----lancia la procedura principale------------
         InitInter()
@@ -441,8 +443,8 @@ Public Class LabelEditor
             nText = String.Empty
             ' The new id is "L" plus one more than the number after the first character of the
             ' last child's name. With a last child "L7" the new element is "L8", so every child of
-            ' DTC_DATA must be named with one letter followed by digits.
-            nText = "L" & (CInt(xdc.Item("DTC_DATA").LastChild.Name.Substring(1)) + 1)
+            ' DTC_DATA must be named with one letter followed by digits. With no label yet it is "L1".
+            If xdc.Item("DTC_DATA").HasChildNodes Then nText = "L" & (CInt(xdc.Item("DTC_DATA").LastChild.Name.Substring(1)) + 1) Else nText = "L1"
 
             REM crea l'elemento
             REM append inserisce alla fine
@@ -499,6 +501,9 @@ Public Class LabelEditor
         ' The order written above is the new element's zero-based position after the append: with
         ' three children it is 2.
         xdc.Save(dataFile)
+        ' A data file that did not load, an entry that was not found or a save that failed leaves
+        ' the editor open with the error, as nothing was stored.
+        If Err.Number <> 0 Then MsgBox(Err.Description, MsgBoxStyle.Exclamation) : Exit Sub
 
         REM ricarica le labels e riposiziona
         REM -----------------------------------------------------------------
@@ -626,6 +631,7 @@ Public Class LabelEditor
             hL.BackColor = cD.Color
 
         End If
+        cD.Dispose()
     End Sub
 
 #End Region

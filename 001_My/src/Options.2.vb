@@ -22,10 +22,12 @@ Partial Public Class Options
         cbFNE.Items.Clear()
         ' Both font combos get the same list of installed families, so a saved family that is no
         ' longer installed cannot be built in LoadSettings.
-        For Each f As Drawing.FontFamily In New Drawing.Text.InstalledFontCollection().Families
+        Dim ifc As New Drawing.Text.InstalledFontCollection()
+        For Each f As Drawing.FontFamily In ifc.Families
             cbFNL.Items.Add(f.Name)                    'add font names to combobox
             cbFNE.Items.Add(f.Name)
         Next
+        ifc.Dispose()
         lDate.Text = Format(_d, "D")                   'display the date
         lTime.Text = Format(_d, "T")                   'display the time
         LoadSettings()
@@ -77,6 +79,9 @@ Partial Public Class Options
         'event preview part
         cbFNE.Text = ms.e_fn                           'display the font family
         nudFSE.Value = ms.e_fs
+        ' Cleared first, so that an unknown event family leaves the event preview's font as it is
+        ' instead of drawing it in the label family.
+        ff = Nothing
         ff = New Drawing.FontFamily(cbFNE.Text)
         pEPreview.Font = New Drawing.Font(ff, CInt(nudFSE.Value / 72 * 96), CType(IIf(ff.IsStyleAvailable(Drawing.FontStyle.Regular), Drawing.FontStyle.Regular, Drawing.FontStyle.Italic), Drawing.FontStyle), Drawing.GraphicsUnit.Pixel)
         lEventP.Font = New Drawing.Font(ff, CInt(nudFSE.Value / 72 * 96), Drawing.FontStyle.Bold, Drawing.GraphicsUnit.Pixel)
@@ -259,6 +264,7 @@ Partial Public Class Options
             l.BorderStyle = BorderStyle.Fixed3D
             l.BackColor = cd.Color                     'set the new custom color
         End If
+        cd.Dispose()
     End Sub
 
     Private Sub FontPreview(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles nudFSL.ValueChanged, cbFNL.SelectedIndexChanged, nudFSE.ValueChanged, cbFNE.SelectedIndexChanged

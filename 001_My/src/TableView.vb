@@ -374,7 +374,7 @@ Public Class TableView
   'Export into file
   Private Sub Export()
     ' Unlike the other handlers, errors here are always skipped, even when started from a Debug
-    ' folder.
+    ' folder; the last one is shown in place of the success message.
     On Error Resume Next
     'Initialize variables
     Dim strFile As String = String.Empty, oExcel As Object, oSheet As Object, _
@@ -401,6 +401,8 @@ Public Class TableView
             MsgBox(SelfService.Nosa("in_use"), MsgBoxStyle.Information)
             Exit Sub
           End If
+          ' Kill fails when there is no such file yet, which is no error of the export.
+          Err.Clear()
 
           'Create an excel object
           oExcel = CreateObject("Excel.Application")
@@ -487,7 +489,7 @@ RedoSeparate:           strSeparator = InputBox(SelfService.Nosa("separator_comm
               ' Only comma output wraps fields in quotes, because counter values such as 1,234
               ' contain commas.
               If strSeparator = "," Then
-                strText &= """" & lItem.SubItems(j).Text & """" & strSeparator
+                strText &= """" & lItem.SubItems(j).Text.Replace("""", """""") & """" & strSeparator
               Else
                 strText &= lItem.SubItems(j).Text & strSeparator
               End If
@@ -500,6 +502,7 @@ RedoSeparate:           strSeparator = InputBox(SelfService.Nosa("separator_comm
           oW.Close()
         End If
 
+        If Err.Number <> 0 Then MsgBox(Err.Description, MsgBoxStyle.Exclamation) : Exit Sub
         MsgBox(SelfService.Nosa("exported_events"), MsgBoxStyle.Information)
       Case Else
     End Select
