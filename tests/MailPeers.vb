@@ -81,12 +81,13 @@ Public MustInherit Class Peer : Implements IDisposable
 End Class
 
 ''' <summary>
-''' Answers like an SMTP server: EHLO, STARTTLS (with Cert), AUTH LOGIN for ann/secret, MAIL (550
-''' when RejectMail), RCPT, DATA (the message goes to Messages), QUIT. With SslFromStart a
-''' connection is TLS from its first byte. Lines read over TLS are logged with "[tls] " before them.
+''' Answers like an SMTP server: EHLO (with Ehlo), STARTTLS (with Cert), AUTH LOGIN for ann/secret, MAIL
+''' (550 when RejectMail), RCPT, DATA (the message goes to Messages; 554 at its end when RejectData),
+''' QUIT. With SslFromStart a connection is TLS from its first byte. Lines read over TLS are logged
+''' with "[tls] " before them.
 ''' </summary>
 Public Class SmtpPeer : Inherits Peer
-    Public Cert As X509Certificate2, SslFromStart, RejectMail As Boolean
+    Public Cert As X509Certificate2, SslFromStart, RejectMail, RejectData As Boolean, Ehlo As String = "250 OK"
     Public ReadOnly Messages As New List(Of String)
 
     Protected Overrides Sub Serve(c As TcpClient, s As Stream)
@@ -104,7 +105,8 @@ Public Class SmtpPeer : Inherits Peer
                 Continue Do
             End If
             Select Case line.Split(" "c)(0).ToUpperInvariant()
-                Case "EHLO", "RCPT" : Say(s, "250 OK")
+                Case "EHLO" : Say(s, Ehlo)
+                Case "RCPT" : Say(s, "250 OK")
                 Case "MAIL" : Say(s, If(RejectMail, "550 not from you", "250 OK"))
                 Case "AUTH" : auth = 1 : Say(s, "334 VXNlcm5hbWU6")
                 Case "STARTTLS" : Say(s, "220 go ahead") : s = Secure(s) : tls = True
@@ -119,7 +121,7 @@ Public Class SmtpPeer : Inherits Peer
                     SyncLock Messages
                         Messages.Add(m.ToString())
                     End SyncLock
-                    Say(s, "250 queued")
+                    Say(s, If(RejectData, "554 not taken", "250 queued"))
                 Case "QUIT" : Say(s, "221 bye") : Exit Do
                 Case Else : Say(s, "500 what?")
             End Select

@@ -111,7 +111,8 @@ Public Class MailTests
         free.Start() : Dim port As Integer = CType(free.LocalEndpoint, IPEndPoint).Port : free.Stop()
         Assert.False(m.Connect("127.0.0.1", port))
         Assert.Single(errors)
-        Using peer As New SmtpPeer
+        ' EHLO is answered in two lines, the first longer than two reads, as servers list what they can do.
+        Using peer As New SmtpPeer With {.Ehlo = "250-peer " & New String("x"c, 3000) & vbCrLf & "250 AUTH LOGIN"}
             m = NewSmtp(errors, "nobody")
             Assert.True(m.Connect("127.0.0.1", peer.Port))
             Assert.False(m.SendMsg(Mail()))
@@ -129,6 +130,29 @@ Public Class MailTests
             ' The first refusal ends the session and starts a new one for the second try.
             Assert.Equal(2, peer.Log.Where(Function(l) l.StartsWith("MAIL FROM")).Count())
             Assert.Equal(2, peer.Log.Where(Function(l) l.StartsWith("AUTH")).Count())
+            peer.RejectMail = False : peer.RejectData = True
+            m = NewSmtp(errors, "ann")
+            Assert.True(m.Connect("127.0.0.1", peer.Port))
+            Assert.False(m.SendMsg(Mail()))
+            Assert.StartsWith("Error occurred after sent the end tag: 554", errors.Last())
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub LeavesWhatIsNoFileAsWrittenAndSendsFileUris()
+        Dim snd As String = New Uri(TempFile("s.wav", {6})).AbsoluteUri, c() As Byte = Nothing
+        Dim body As String = "<body background=""https://example.test/bg.jpg""><bgsound src=""" & snd & """><img src=""pic.png""><IMG src=""data:image/png;base64,AAAA""></body>"
+        Using peer As New SmtpPeer
+            Dim errors As New List(Of String), m As SMTP = NewSmtp(errors)
+            Assert.True(m.Connect("127.0.0.1", peer.Port))
+            Assert.True(m.SendMsg(Mail(body)), String.Join(vbLf, errors))
+            m.Disconnect()
+            Dim parts() As String = peer.Messages.Single().Split({Sep}, StringSplitOptions.None)
+            Part(parts(1), c)
+            Assert.Equal(body.Replace(snd, "cid:TNMSBACKGROUNDSOUND"), Encoding.UTF8.GetString(c))
+            Assert.Contains("Content-ID: <TNMSBACKGROUNDSOUND>", Part(parts(2), c))
+            Assert.Equal(New Byte() {6}, c)
+            Assert.Equal(4, parts.Length)
         End Using
     End Sub
 

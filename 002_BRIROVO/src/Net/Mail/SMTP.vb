@@ -280,6 +280,8 @@ Public Class SMTP
         Dim tbody As String = String.Empty
         Dim trycount As Integer
         Dim theMail As TMailMessage
+        Dim u As Uri = Nothing
+        Dim sBody As String = String.Empty
 
         Try
             If Protocol = SecureProtocol.SSL Then
@@ -375,10 +377,10 @@ jumpfrom:
                 SendData(headerContent)
                 headerContent = ""
             End If
-            ' With no SendTime, the date is built from local time with no zone offset. Otherwise
-            ' SendTime is sent exactly as given.
+            ' With no SendTime, the date is built from local time with its zone offset, such as
+            ' "+0100". Otherwise SendTime is sent exactly as given.
             If theMail.SendTime.Trim().Length() = 0 Then
-                headerContent += "Date: " & GetEnglishWeekdayName(Weekday(Now, vbSunday)) & ", " & Now.Day() & " " & GetEnglishMonthName(Month(Now)) & " " & Year(Now) & " " & Format(Now, "HH:mm:ss") & vbCrLf
+                headerContent += "Date: " & GetEnglishWeekdayName(Weekday(Now, vbSunday)) & ", " & Now.Day() & " " & GetEnglishMonthName(Month(Now)) & " " & Year(Now) & " " & Format(Now, "HH:mm:ss") & " " & Replace(Format(Now, "zzz"), ":", "") & vbCrLf
             Else
                 headerContent += "Date: " & theMail.SendTime & vbCrLf
             End If
@@ -474,6 +476,11 @@ jumpfrom:
                 If sstart < 1 Then
                     Exit Do
                 End If
+                ' Only an absolute path or a file URI names a file to send. Any other src, such as
+                ' a relative path or a data URI, is left as written.
+                If Not Uri.TryCreate(Split(Mid(theMail.Body, sstart + 1), Chr(34))(0), UriKind.Absolute, u) OrElse Not u.IsFile Then
+                    GoTo 30
+                End If
                 bodyContent = bodyContent & Mid(theMail.Body, 1, sstart - 1)
                 theMail.Body = Mid(theMail.Body, sstart + 1)
                 bodyContent = bodyContent & Chr(34) & "cid:TNMSINNERRESOURCES" & Format(bookmark, "00") & Chr(34)
@@ -493,6 +500,7 @@ jumpfrom:
             RaiseEvent Progress(6, "Processing the background picture...")
 
             bodyContent = ""
+            sBody = theMail.Body
             ' Only the first background attribute is handled, and the quoted form is tried first.
             ' sstart + 10 keeps "background=" (11 characters). The quoted branch also skips the
             ' opening quote.
@@ -521,10 +529,20 @@ jumpfrom:
                 sBackGround = Mid(theMail.Body, 1, send - 1)
                 theMail.Body = bodyContent & Chr(34) & "cid:TNMSBACKGROUNDPICTURE" & Chr(34) & Mid(theMail.Body, send + 1)
             End If
+            ' The cid stands only for a file that is sent below: one that is there, named by an
+            ' absolute path or a file URI. Any other value, such as a web address, is left as
+            ' written.
+            If Uri.TryCreate(sBackGround, UriKind.Absolute, u) AndAlso u.IsFile AndAlso FileIO.FileSystem.FileExists(u.LocalPath) Then
+                sBackGround = u.LocalPath
+            Else
+                sBackGround = String.Empty
+                theMail.Body = sBody
+            End If
 
             RaiseEvent Progress(7, "Processing the background sound...")
 
             bodyContent = ""
+            sBody = theMail.Body
             ' Only the first <bgsound> is handled, the same way as images, with a fixed
             ' Content-ID.
             sstart = InStr(1, UCase(theMail.Body), "<BGSOUND", CompareMethod.Binary)
@@ -547,6 +565,13 @@ jumpfrom:
                         End If
                     End If
                 End If
+            End If
+            ' As for the background picture, only a file that is sent below gets the cid.
+            If Uri.TryCreate(sBackSound, UriKind.Absolute, u) AndAlso u.IsFile AndAlso FileIO.FileSystem.FileExists(u.LocalPath) Then
+                sBackSound = u.LocalPath
+            Else
+                sBackSound = String.Empty
+                theMail.Body = sBody
             End If
 jumptext:
 
@@ -633,9 +658,15 @@ jumptext:
 
             RaiseEvent Progress(13, "Sending the end tag...")
 
-            ' A line with just "." ends the DATA section. The reply is read but not checked.
+            ' A line with just "." ends the DATA section. Its reply tells whether the server took
+            ' the message.
             SendData(vbCrLf & "." & vbCrLf)
             returnCode = ReceiveData()
+            If Left(returnCode, 1) <> "2" AndAlso Left(returnCode, 1) <> "3" Then
+                RaiseEvent ErrorOccurred("Error occurred after sent the end tag: " & returnCode)
+                tmm.Body = tbody
+                Return False
+            End If
 
             theMail = Nothing
 
@@ -770,26 +801,32 @@ jumptext:
         End Try
     End Sub
     ''' <summary>
-    ''' Returns what a single read delivers, at most 1024 bytes, and "" on error. An empty reply
-    ''' fails every first-character check the callers make.
+    ''' Returns one whole reply, and "" on error. A reply can take several reads of at most 1024
+    ''' bytes, so reading goes on until its last line ("250 OK", where "250-" lines come before
+    ''' it) is complete, or the server closes. An empty reply fails every first-character check
+    ''' the callers make.
     ''' </summary>
     Private Function ReceiveData() As String
         Dim byRec() As Byte
         Dim pos As Integer
+        Dim reply As String = String.Empty
         ReDim byRec(1024)
         Try
-            If Not _sslStream Is Nothing Then
-                If _sslStream.IsAuthenticated Then
-                    pos = _sslStream.Read(byRec, 0, 1024)
-                    Return Encoding.UTF8.GetString(byRec, 0, pos)
+            Do
+                If Not _sslStream Is Nothing Then
+                    If _sslStream.IsAuthenticated Then
+                        pos = _sslStream.Read(byRec, 0, 1024)
+                    Else
+                        pos = _tcp.Client.Receive(byRec)
+                    End If
                 Else
                     pos = _tcp.Client.Receive(byRec)
-                    Return Encoding.UTF8.GetString(byRec, 0, pos)
                 End If
-            Else
-                pos = _tcp.Client.Receive(byRec)
-                Return Encoding.UTF8.GetString(byRec, 0, pos)
-            End If
+                reply = reply & Encoding.UTF8.GetString(byRec, 0, pos)
+                ' The last line starts after the line feed before the final one, and its fourth
+                ' character is "-" only when more lines follow.
+            Loop Until pos = 0 OrElse (Right(reply, 1) = vbLf AndAlso Mid(vbLf & reply, InStrRev(vbLf & reply, vbLf, Len(reply)) + 4, 1) <> "-")
+            Return reply
         Catch ex As Exception
             RaiseEvent ErrorOccurred(ex.ToString)
             Return ""
