@@ -92,16 +92,18 @@ Public Class ControlTests
                    Assert.All(all, Sub(n) Assert.True(n.Checked))
                    Assert.All(all, Sub(n) Assert.Equal(1, n.StateImageIndex))
 
-                   a1.Checked = False                        ' up: a partly checked; root counts a as checked
+                   a1.Checked = False                        ' up: a partly checked, and so root
                    Assert.Equal({False, True, True, True}, {a1.Checked, a.Checked, a2.Checked, root.Checked})
-                   Assert.Equal({0, 2, 1}, {a1.StateImageIndex, a.StateImageIndex, root.StateImageIndex})
+                   Assert.Equal({0, 2, 2}, {a1.StateImageIndex, a.StateImageIndex, root.StateImageIndex})
 
                    a1.Checked = True                         ' all of a's children again
                    Assert.True(a.Checked)
+                   Assert.Equal({1, 1}, {a.StateImageIndex, root.StateImageIndex})
                    b.Checked = False                         ' root partly checked
                    Assert.Equal(2, root.StateImageIndex)
                    a.Checked = False                         ' none of root's
                    Assert.False(root.Checked)
+                   Assert.Equal(0, root.StateImageIndex)
                    Assert.All({a1, a2}, Sub(n) Assert.False(n.Checked))
                End Sub)
     End Sub

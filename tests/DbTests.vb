@@ -39,6 +39,15 @@ Public Class DbTests
         ss = Open(f)
         Assert.Equal("NEW YEAR EVE", ss.Retrieve1V("SELECT name FROM ev WHERE id = 1"))
         ss.Disconnect()
+        ' Connected to another file: the first one is let go.
+        f = TempDb()
+        ss = Open(f)
+        ss.DbFile = TempDb()
+        Assert.True(ss.Connect())
+        Dim fds As String = "", e As String = ""
+        TProcess.GetExternalOutput("ls", "-l /proc/" & Process.GetCurrentProcess.Id & "/fd", fds, e)
+        Assert.DoesNotContain(f, fds)
+        ss.Disconnect()
     End Sub
 
     <Fact>
@@ -67,7 +76,7 @@ Public Class DbTests
         Assert.Equal(0, ss.Count("missing"))
         Assert.Equal(0, ss.Count("missing", "1 = 1"))
         Assert.Equal("", ss.Retrieve1V("SELECT nothing FROM missing"))
-        ss.Modify("NOT SQL")
+        Assert.ThrowsAny(Of Exception)(Sub() ss.Modify("NOT SQL"))   ' but not a failing write
         ss.Disconnect()
         ' A folder is no database file; a never connected service answers the same way.
         Dim bad As New SQLiteService With {.DbFile = Path.GetTempPath()}

@@ -229,6 +229,7 @@ Public Class LibraryTests
             Dim want As String = Choose(pos, "00", "10", "20", "02", "12", "22", "11").ToString
             Assert.Equal(pos.ToString & " " & want, pos.ToString & " " & col & row)
         Next
+        Assert.ThrowsAny(Of Exception)(Sub() TImage.AddWatermarkText(src, Path.Combine(d, "no/out.png"), ImageFormat.Png, "WM", "DejaVu Sans", 16, True, False, False, TImage.WatermarkPosition.Center, Color.Red, 255))
         Directory.Delete(d, True)
     End Sub
 
@@ -248,6 +249,7 @@ Public Class LibraryTests
             Assert.Equal(New Size(30, 60), b.Size)
             Assert.Equal({Color.Red, Color.Blue, Color.White}.Select(Function(c) c.ToArgb), {b.GetPixel(29, 19), b.GetPixel(0, 20), b.GetPixel(10, 20)}.Select(Function(c) c.ToArgb))
         End Using
+        Assert.ThrowsAny(Of Exception)(Sub() TImage.CombineImages(files, "V", Path.Combine(d, "no/out.png"), ImageFormat.Png))
         File.Delete(out)
         TImage.CombineImages(files, "D", out, ImageFormat.Png)
         TImage.CombineImages(New List(Of String) From {red}, "H", out, ImageFormat.Png)
@@ -258,8 +260,10 @@ Public Class LibraryTests
     <Fact>
     Public Sub B11_RunAHelperAndKillAProcessByName()
         Dim output As String = "", err As String = ""
-        TProcess.GetExternalOutput("/bin/sh", "-c ""echo out; echo err >&2""", output, err)
-        Assert.Equal({"out", "err"}, {output.Trim, err.Trim})
+        ' Over 100 KB to the error stream while the output is still open.
+        Dim run As Tasks.Task = Tasks.Task.Run(Sub() TProcess.GetExternalOutput("/bin/sh", "-c ""echo out; seq 20000 >&2""", output, err))
+        Assert.True(run.Wait(10000))
+        Assert.Equal({"out", "20000"}, {output.Trim, err.Trim.Split(ChrW(10)).Last})
 
         Dim d As String = TempDir(), name As String = "kp" & Guid.NewGuid.ToString("N").Substring(0, 8)
         File.Copy("/bin/sleep", Path.Combine(d, name))

@@ -23,6 +23,7 @@ Namespace Db
         '''</project>
         Public Function Connect() As Boolean
             On Error Resume Next
+            Disconnect()
 
             ' The Password key is added only for a non-empty DbPwd. Both values are concatenated
             ' into the connection string, so a ';' in either is read as a key separator.
@@ -33,7 +34,7 @@ Namespace Db
             End If
             _conn.Open()
 
-            If _conn.State = ConnectionState.Open Then
+            If Err.Number = 0 AndAlso _conn.State = ConnectionState.Open Then
                 Return True
             Else
                 Return False
@@ -142,8 +143,7 @@ Namespace Db
         End Function
 
         Public Sub Modify(ByVal sql As String)
-            ' Errors are swallowed and the affected-row count is discarded.
-            On Error Resume Next
+            ' A failing write raises its error to the caller; the affected-row count is discarded.
             Dim _cmd As SQLiteCommand
             _cmd = New SQLiteCommand(sql, _conn)
             _cmd.ExecuteNonQuery()

@@ -204,6 +204,7 @@ Namespace UIControl
                         CheckBoxRenderer.DrawCheckBox(g, New Point(0, 1), CheckBoxState.MixedNormal)
 
                 End Select
+                g.Dispose()
 
                 StateImageList.Images.Add(b)
             Next
@@ -274,9 +275,8 @@ Namespace UIControl
         End Sub
 
         ''' <summary>
-        ''' Counts only direct children's Checked values; a child showing the mixed image counts by
-        ''' its Checked value alone. Climbing stops at the first ancestor whose image index did not
-        ''' change.
+        ''' Counts only direct children's Checked values; a child showing the mixed image makes the
+        ''' node mixed too. Climbing stops at the first ancestor whose image index did not change.
         ''' </summary>
         Protected Sub UpdateParentState(ByVal tn As TreeNode)
             Dim tnWasMixedState As Integer
@@ -289,6 +289,7 @@ Namespace UIControl
                     If childTreeNode.Checked Then
                         numChecked += 1
                     End If
+                    If childTreeNode.StateImageIndex = CheckedState.Mixed Then numChecked = -1 : Exit For
                 Next
 
                 Select Case True
@@ -296,10 +297,12 @@ Namespace UIControl
                     'all child are unchecked
                     Case numChecked = 0
                         tn.Checked = False
+                        tn.StateImageIndex = CheckedState.UnChecked
 
                         'all child are checked
                     Case numChecked = tn.Nodes.Count
                         tn.Checked = True
+                        tn.StateImageIndex = CheckedState.Checked
 
                         'some childs are checked
                     Case Else

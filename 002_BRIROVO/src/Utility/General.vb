@@ -142,7 +142,7 @@ hint1:
         Dim s As String = String.Empty, c = source.Length - 1
         Randomize()
         For i = 1 To length
-            s &= Mid(source, CInt(Rnd() * c + 1), 1)
+            s &= Mid(source, Int(Rnd() * (c + 1)) + 1, 1)
         Next
         Return s
     End Function

@@ -40,6 +40,7 @@ Public Class TFile
     Private Declare Function ShellExecuteEx Lib "shell32.dll" (ByRef lpShellInfo As SHELLEXECUTEINFO) As Integer
     Private Declare Function SHEmptyRecycleBin Lib "shell32.dll" Alias "SHEmptyRecycleBinA" (ByVal hWnd As Integer, ByVal pszRootPath As String, ByVal dwFlags As Integer) As Integer
     Private Declare Function SHUpdateRecycleBinIcon Lib "shell32.dll" () As Integer
+    Private Declare Function DestroyIcon Lib "user32.dll" (ByVal hIcon As IntPtr) As Integer
 
     Private Declare Auto Function SHGetFileInfo Lib "shell32.dll" (ByVal pszPath As String, ByVal dwFileAttributes As Integer, ByRef psfi As SHFILEINFO, ByVal cbFileInfo As Integer, ByVal uFlags As Integer) As IntPtr
     Private Const SHERB_NOCONFIRMATION As Integer = &H1
@@ -61,7 +62,8 @@ Public Class TFile
         fi.szTypeName = New String(CChar(vbNullChar), 80)
         SHGetFileInfo(file, FILE_ATTRIBUTE_NORMAL, fi, Marshal.SizeOf(fi), SHGFI_ICON + SHGFI_SMALLICON + SHGFI_USEFILEATTRIBUTES)
 
-        Return System.Drawing.Icon.FromHandle(fi.hIcon)
+        GetSmallIcon = CType(System.Drawing.Icon.FromHandle(fi.hIcon).Clone(), System.Drawing.Icon)
+        DestroyIcon(fi.hIcon)
     End Function
 
 
@@ -104,17 +106,18 @@ Public Class TFile
         End Try
     End Sub
 
-    Public Shared Sub CreateShortcut(ByVal shortcutName As String, ByVal target As String, ByVal startPath As String)
+    Public Shared Function CreateShortcut(ByVal shortcutName As String, ByVal target As String, ByVal startPath As String) As Boolean
         Try
             Dim objWSH As IWshRuntimeLibrary.WshShell = New IWshRuntimeLibrary.WshShell
             Dim objShortcut As IWshRuntimeLibrary.IWshShortcut = objWSH.CreateShortcut(shortcutName)
             objShortcut.TargetPath = target
             objShortcut.WorkingDirectory = startPath
             objShortcut.Save()
+            Return True
         Catch ex As Exception
-
+            Return False
         End Try
-    End Sub
+    End Function
 
     Public Shared Function ReadIni(ByVal fileName As String, ByVal segment As String, ByVal keyName As String) As String
         On Error Resume Next

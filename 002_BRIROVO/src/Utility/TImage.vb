@@ -34,6 +34,7 @@ Public Class TImage
         Else
             pb.SizeMode = PictureBoxSizeMode.CenterImage
         End If
+        imga.Dispose()
     End Sub
 
     Shared Sub AddWatermarkText(oldFile As String, newFile As String, _
@@ -114,10 +115,11 @@ Public Class TImage
             drawBrush.Dispose()
             textBrush.Dispose()
 
-            ' A failure while drawing or saving is caught here and does not reach the caller.
+            ' A failure while drawing or saving reaches the caller, after the cleanup below.
             bmp.Save(newFile, format)
 
         Catch ex As Exception
+            Throw
         Finally
             img.Dispose()
             bmp.Dispose()
@@ -172,6 +174,7 @@ Public Class TImage
             img.Dispose() : bitmap.Dispose()
         Next
 
+        On Error GoTo 0
         bmp.Save(output, format)
         bmp.Dispose()
         g.Dispose()

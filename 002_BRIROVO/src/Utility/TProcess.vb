@@ -16,18 +16,20 @@ Public Class TProcess
     ''' <param name="method">T -> killing process by Window Title, N -> By process name</param>
     ''' <param name="str">Window Title or Name of a process</param>
     Public Shared Sub KillProcess(method As String, str As String)
-        ' Any error moves on to the next statement.
+        ' Any error moves on to the next statement, except that a failing Kill reaches the caller.
         On Error Resume Next
         If Len(str.Trim) = 0 Then Exit Sub
         Dim myProcess As Process()
         myProcess = System.Diagnostics.Process.GetProcesses()
         For Each proc As Process In myProcess
             ' Title must match exactly, including case. Process name ignores case. Only the first
-            ' match is killed, and any other method kills nothing.
+            ' match is killed, and any other method kills nothing. A process that can't be read (it
+            ' has ended during the scan) is passed over.
+            Err.Clear()
             If str = proc.MainWindowTitle And method = "T" Then
-                proc.Kill() : Exit For
+                If Err.Number = 0 Then On Error GoTo 0 : proc.Kill() : Exit For
             ElseIf str.ToLower = proc.ProcessName.ToLower And method = "N" Then
-                proc.Kill() : Exit For
+                If Err.Number = 0 Then On Error GoTo 0 : proc.Kill() : Exit For
             End If
         Next
     End Sub
@@ -53,9 +55,11 @@ Public Class TProcess
         End With
         Prc = Process.Start(Prc.StartInfo)
         ' Both streams are read to the end before WaitForExit, so the call returns only after the
-        ' helper has closed its output.
+        ' helper has closed its output. The error stream is read alongside, so that a full error
+        ' pipe can't stop the helper.
+        Dim errRead = Prc.StandardError.ReadToEndAsync()
         output = Prc.StandardOutput.ReadToEnd()
-        err = Prc.StandardError.ReadToEnd()
+        err = errRead.Result
         Prc.WaitForExit()
         Prc.Close()
     End Sub
