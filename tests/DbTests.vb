@@ -76,7 +76,7 @@ Public Class DbTests
         Assert.Equal(0, ss.Count("missing"))
         Assert.Equal(0, ss.Count("missing", "1 = 1"))
         Assert.Equal("", ss.Retrieve1V("SELECT nothing FROM missing"))
-        Assert.ThrowsAny(Of Exception)(Sub() ss.Modify("NOT SQL"))   ' but not a failing write
+        Assert.False(ss.Modify("NOT SQL"))   ' but a failing write says so
         ss.Disconnect()
         ' A folder is no database file; a never connected service answers the same way.
         Dim bad As New SQLiteService With {.DbFile = Path.GetTempPath()}

@@ -142,12 +142,15 @@ Namespace Db
 
         End Function
 
-        Public Sub Modify(ByVal sql As String)
-            ' A failing write raises its error to the caller; the affected-row count is discarded.
+        Public Function Modify(ByVal sql As String) As Boolean
+            ' Errors are swallowed, and False tells of a write that failed; the affected-row count
+            ' is discarded.
+            On Error Resume Next
             Dim _cmd As SQLiteCommand
             _cmd = New SQLiteCommand(sql, _conn)
             _cmd.ExecuteNonQuery()
-        End Sub
+            Return Err.Number = 0
+        End Function
 
 #End Region
 

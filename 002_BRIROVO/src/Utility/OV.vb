@@ -26,13 +26,13 @@ Public Class OV
         Return _ssApp.Retrieve1V("SELECT value FROM appsettings WHERE '" & Replace(propertyName, "'", "''") & "' = property")
     End Function
 
-    Public Sub SetAppSetting(propertyName As String, propertyValue As String)
+    Public Function SetAppSetting(propertyName As String, propertyValue As String) As Boolean
         If _ssApp.Count("appsettings", "property = '" & Replace(propertyName, "'", "''") & "'") > 0 Then
-            _ssApp.Modify("UPDATE appsettings SET value = '" & propertyValue.Replace("'", "''") & "' WHERE '" & Replace(propertyName, "'", "''") & "' = property")
+            Return _ssApp.Modify("UPDATE appsettings SET value = '" & propertyValue.Replace("'", "''") & "' WHERE '" & Replace(propertyName, "'", "''") & "' = property")
         Else
-            _ssApp.Modify("INSERT INTO appsettings(property, value) SELECT '" & Replace(propertyName, "'", "''") & "', '" & propertyValue.Replace("'", "''") & "'")
+            Return _ssApp.Modify("INSERT INTO appsettings(property, value) SELECT '" & Replace(propertyName, "'", "''") & "', '" & propertyValue.Replace("'", "''") & "'")
         End If
-    End Sub
+    End Function
 
 End Class
 End Namespace
