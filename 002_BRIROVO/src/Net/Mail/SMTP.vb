@@ -529,15 +529,10 @@ jumpfrom:
                 sBackGround = Mid(theMail.Body, 1, send - 1)
                 theMail.Body = bodyContent & Chr(34) & "cid:TNMSBACKGROUNDPICTURE" & Chr(34) & Mid(theMail.Body, send + 1)
             End If
-            ' The cid stands only for a file that is sent below: one that is there, named by an
-            ' absolute path or a file URI. Any other value, such as a web address, is left as
-            ' written.
-            If Uri.TryCreate(sBackGround, UriKind.Absolute, u) AndAlso u.IsFile AndAlso FileIO.FileSystem.FileExists(u.LocalPath) Then
-                sBackGround = u.LocalPath
-            Else
-                sBackGround = String.Empty
-                theMail.Body = sBody
-            End If
+            ' The cid stands only for a file that is sent below. Any other value, such as a web
+            ' address, is left as written.
+            sBackGround = LocalFile(sBackGround)
+            If sBackGround.Length = 0 Then theMail.Body = sBody
 
             RaiseEvent Progress(7, "Processing the background sound...")
 
@@ -567,12 +562,8 @@ jumpfrom:
                 End If
             End If
             ' As for the background picture, only a file that is sent below gets the cid.
-            If Uri.TryCreate(sBackSound, UriKind.Absolute, u) AndAlso u.IsFile AndAlso FileIO.FileSystem.FileExists(u.LocalPath) Then
-                sBackSound = u.LocalPath
-            Else
-                sBackSound = String.Empty
-                theMail.Body = sBody
-            End If
+            sBackSound = LocalFile(sBackSound)
+            If sBackSound.Length = 0 Then theMail.Body = sBody
 jumptext:
 
             RaiseEvent Progress(8, "Sending the content...")
@@ -800,6 +791,15 @@ jumptext:
             RaiseEvent ErrorOccurred(ex.ToString)
         End Try
     End Sub
+    ''' <summary>
+    ''' The local path of a file that is there, named by an absolute path or a file URI; "" for
+    ''' any other value.
+    ''' </summary>
+    Private Shared Function LocalFile(ByVal value As String) As String
+        Dim u As Uri = Nothing
+        If Uri.TryCreate(value, UriKind.Absolute, u) AndAlso u.IsFile AndAlso FileIO.FileSystem.FileExists(u.LocalPath) Then Return u.LocalPath
+        Return String.Empty
+    End Function
     ''' <summary>
     ''' Returns one whole reply, and "" on error. A reply can take several reads of at most 1024
     ''' bytes, so reading goes on until its last line ("250 OK", where "250-" lines come before
