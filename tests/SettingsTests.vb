@@ -37,8 +37,9 @@ Public Class SettingsTests
                    Assert.Equal("|Mo|D|S|HL|", Global.My.Settings.e_display)
                    Assert.Equal(2000, m.t.Interval)
                    Pump(2500)
-                   Dim days As String = Format(DateDiff(DateInterval.Second, New Date(2000, 1, 1), Now) / 86400, "#,0.####")
-                   Assert.Equal(days, Panel(m, "Old").Controls("llDV").Text)
+                   ' The counter shows the time of its last tick, up to one interval ago.
+                   Dim days = Enumerable.Range(0, 3).Select(Function(back) Format(DateDiff(DateInterval.Second, New Date(2000, 1, 1), Now.AddSeconds(-back)) / 86400, "#,0.####"))
+                   Assert.Contains(Panel(m, "Old").Controls("llDV").Text, days)
 
                    OnNextForm(Sub(f)
                                   Dim o As Options = f
