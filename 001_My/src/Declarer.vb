@@ -1,4 +1,3 @@
-Imports ZALVINIA.Resources
 Imports System.Collections.Generic
 
 Module Declarer

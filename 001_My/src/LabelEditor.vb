@@ -1,5 +1,4 @@
 REM FL
-Imports ZALVINIA_Core_Foundation_Framework.ZALVINIA_Core_Foundation_Framework
 
 
 Public Class LabelEditor

@@ -1,4 +1,3 @@
-Imports TSS_Foundation_Libraries.TSS_Foundation_Library
 
 Partial Public Class Options
     Inherits System.Windows.Forms.Form
@@ -32,7 +31,6 @@ Partial Public Class Options
         ' The absolute value makes a date in the future count up the same way as one in the past.
         sc = Math.Abs(DateDiff(DateInterval.Second, _d, Now))
 
-        'ЗАПОЛНИТЕЛЬ
         Dim n As Integer
         If cbYears.Checked Then
             Dim ly As New Label
@@ -216,7 +214,6 @@ Partial Public Class Options
         Dim sc As Long
         sc = Math.Abs(DateDiff(DateInterval.Second, _d, Now))
 
-        'ЗАПОЛНИТЕЛЬ
         For Each Item As Control In pEPreview.Controls
             ' These names must match the ones given in DispElements. A label with any other name
             ' is left unchanged.

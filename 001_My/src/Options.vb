@@ -50,6 +50,4 @@ Partial Public Class Options
     ''' </summary>
     Friend WithEvents t As System.Windows.Forms.Timer
 
-#Region "Options Variables"
-#End Region
 End Class

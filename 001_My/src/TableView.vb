@@ -5,10 +5,6 @@ Imports Microsoft.VisualBasic.FileIO
 Imports Microsoft.VisualBasic.FileIO.FileSystem
 
 Imports BRIROVO.UIControl
-Imports BRIROVO.TString
-Imports BRIROVO.TEncrypt
-Imports BRIROVO.TFile
-Imports BRIROVO.TBasic
 Public Class TableView
 
   'Track clicking on columns sorting
