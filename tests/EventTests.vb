@@ -132,7 +132,7 @@ Public Class EventTests
                                   ee.Close()
                               End Sub)
                    m.tsmiNewEvent.PerformClick()
-                   Assert.Equal({Nosa("lost_event"), Nosa("event_quote"), Nosa("event_exist"), Nosa("tooltip_quote"), Nosa("check_one")}, Seen)
+                   Assert.Equal({LangText("lost_event"), LangText("event_quote"), LangText("event_exist"), LangText("tooltip_quote"), LangText("check_one")}, Seen)
                    Assert.Equal({"Party"}, Events().Select(Function(x) x.@name))
                End Sub)
     End Sub

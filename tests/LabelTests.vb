@@ -94,7 +94,7 @@ Public Class LabelTests
                                   le.Close()
                               End Sub)
                    m.tsmiNewLabel.PerformClick()
-                   Assert.Equal({Nosa("lost_text"), Nosa("text_quote"), Nosa("label_exist"), Nosa("tooltip_quote")}, Seen)
+                   Assert.Equal({LangText("lost_text"), LangText("text_quote"), LangText("label_exist"), LangText("tooltip_quote")}, Seen)
                    Assert.Single(XDocument.Load(dataFile).Root.Elements())
 
                    Dim lm As LabelsManager = Manager()
@@ -103,7 +103,7 @@ Public Class LabelTests
                    lm.tlv.Items(0).Selected = True
                    Answer("OK")
                    lm.bDel.PerformClick()
-                   Assert.Equal({Nosa("sel_label"), Nosa("last_label")}, Seen.Skip(4))
+                   Assert.Equal({LangText("sel_label"), LangText("last_label")}, Seen.Skip(4))
                    Assert.Single(XDocument.Load(dataFile).Root.Elements())
                End Sub)
     End Sub

@@ -130,13 +130,13 @@ Public Class SettingsTests
                    Next
                    Global.My.Settings.u_ver = unreachable
                    SelfService.CheckLatestVer(True)
-                   Dim cannot As String = Nosa("cannot_connect") & vbCrLf & vbCrLf & Nosa("set_proxy")
-                   Assert.Equal({Nosa("no_new_ver"), cannot, cannot}, Seen)
+                   Dim cannot As String = LangText("cannot_connect") & vbCrLf & vbCrLf & LangText("set_proxy")
+                   Assert.Equal({LangText("no_new_ver"), cannot, cannot}, Seen)
 
                    Global.My.Settings.u_ver = Serve("9.1")
                    Answer("OK")
                    Dim addresses() As String = Opened(Sub() m.tsmiUpdate.PerformClick())
-                   Assert.Equal(Nosa("new_ver_found"), Seen.Last())
+                   Assert.Equal(LangText("new_ver_found"), Seen.Last())
                    ' The two addresses open side by side, so they may be logged in either order.
                    Assert.Equal({Global.My.Settings.u_installer, Global.My.Settings.u_updates}.OrderBy(Function(a) a), addresses.OrderBy(Function(a) a))
                End Sub)

@@ -31,10 +31,10 @@ Public Class TableTests
                    Dim beta As ListViewItem = tv.tlv.Items(1)
                    Dim d As New Date(2015, 5, 5, 5, 5, 5)
                    Dim sec As Long = DateDiff(DateInterval.Second, d, Now)
-                   Assert.Equal({"Work", "Beta", Nosa("past"), Format(d, "D") & " + " & Format(d, "T")}, beta.SubItems.Cast(Of ListViewItem.ListViewSubItem).Take(4).Select(Function(s) s.Text))
+                   Assert.Equal({"Work", "Beta", LangText("past"), Format(d, "D") & " + " & Format(d, "T")}, beta.SubItems.Cast(Of ListViewItem.ListViewSubItem).Take(4).Select(Function(s) s.Text))
                    Assert.Equal(Format(sec / 3600 / 24 / 365.25, "#,0.###"), beta.SubItems(4).Text)
                    Assert.InRange(CLng(beta.SubItems(10).Text.Replace(",", "")), sec - 2, sec + 2)
-                   Assert.Equal(Nosa("future"), tv.tlv.Items(0).SubItems(2).Text)
+                   Assert.Equal(LangText("future"), tv.tlv.Items(0).SubItems(2).Text)
 
                    ColumnClick(tv, 4)
                    Assert.Equal({"Beta", "Alpha", "Gamma"}, Names(tv.tlv.Items))
@@ -90,7 +90,7 @@ Public Class TableTests
                        Click(tv.lExport)
                    Next
                    ' A file that can't be written is no success.
-                   Assert.Equal({Nosa("exported_events"), Nosa("exported_events"), Nosa("exported_events"), Nosa("exported_events")}, Seen.Where(Function(s) s = Nosa("exported_events")))
+                   Assert.Equal({LangText("exported_events"), LangText("exported_events"), LangText("exported_events"), LangText("exported_events")}, Seen.Where(Function(s) s = LangText("exported_events")))
 
                    Dim csv() As String = File.ReadAllLines(Path.Combine(dir, "e.csv"))
                    Assert.Equal("""" & header.Replace(",", """,""") & """", """" & csv(0).Replace(",", """,""") & """")
@@ -127,7 +127,7 @@ Public Class TableTests
                    tv.Show()
                    Answer("OK")
                    Click(tv.lExport)
-                   Assert.Equal({Nosa("sel_event"), Nosa("input_event"), Nosa("no_event_found"), Nosa("no_event")}, Seen)
+                   Assert.Equal({LangText("sel_event"), LangText("input_event"), LangText("no_event_found"), LangText("no_event")}, Seen)
                End Sub)
     End Sub
 End Class

@@ -30,7 +30,7 @@ Public Class EventEditor
                 Dim xdoc As New Xml.XmlDocument
                 xdoc.Load(dataFile)
                 Dim node As XmlNode = xdoc.SelectSingleNode("/DTC_DATA/*[@text = """ & currentLabel & """]").SelectSingleNode("*[@name = """ & clickedEvent & """]")
-                Me.Text = IIf(Main.Tag.ToString = "EE", Nosa("edit_event") & clickedEvent, Nosa("new_event")).ToString
+                Me.Text = IIf(Main.Tag.ToString = "EE", LangText("edit_event") & clickedEvent, LangText("new_event")).ToString
                 tbEvent.Text = clickedEvent
                 tbTooltip.Text = node.Attributes("tooltip").Value
                 Dim time As String = node.Attributes("time").Value
@@ -67,11 +67,11 @@ Public Class EventEditor
         For Each c As Control In Me.Controls
             ' AccessibleDescription holds the key for Text, and AccessibleName holds the key for
             ' the tooltip. Panels are walked one level deep, for Text only.
-            If Not c.AccessibleDescription Is Nothing Then If c.AccessibleDescription.Length > 0 Then c.Text = Nosa(c.AccessibleDescription)
-            If Not c.AccessibleName Is Nothing Then If c.AccessibleName.Length > 0 Then tt.SetToolTip(c, Nosa(c.AccessibleName))
+            If Not c.AccessibleDescription Is Nothing Then If c.AccessibleDescription.Length > 0 Then c.Text = LangText(c.AccessibleDescription)
+            If Not c.AccessibleName Is Nothing Then If c.AccessibleName.Length > 0 Then tt.SetToolTip(c, LangText(c.AccessibleName))
             If TypeOf (c) Is Panel Then
                 For Each c2 As Control In c.Controls
-                    If Not c2.AccessibleDescription Is Nothing Then If c2.AccessibleDescription.Length > 0 Then c2.Text = Nosa(c2.AccessibleDescription)
+                    If Not c2.AccessibleDescription Is Nothing Then If c2.AccessibleDescription.Length > 0 Then c2.Text = LangText(c2.AccessibleDescription)
                 Next
             End If
         Next
@@ -162,7 +162,7 @@ Public Class EventEditor
             ' Whether this adds a new element or overwrites the clicked one depends only on the
             ' window title. Any title equal to the "new_event" text means a new element, so the
             ' "DUP" mode in InitInter saves a copy.
-            If (Me.Text = Nosa("new_event")) Then
+            If (Me.Text = LangText("new_event")) Then
                 xnode = xDoc.SelectSingleNode("/DTC_DATA/*[@text = """ & currentLabel & """]")
                 ' Child elements are named E followed by a number. The next name is one past the
                 ' number of the last child, e.g. last child E7 gives E8, and an empty group starts
@@ -207,19 +207,19 @@ Public Class EventEditor
         ' passing paths leave by Exit Function.
         Check = True
         If nEvent.Length < 1 Then
-            MsgBox(Nosa("lost_event"), MsgBoxStyle.Information)
+            MsgBox(LangText("lost_event"), MsgBoxStyle.Information)
             tbEvent.Select()
         ElseIf nEvent.Contains("""") Then
-            MsgBox(Nosa("event_quote"), MsgBoxStyle.Information)
+            MsgBox(LangText("event_quote"), MsgBoxStyle.Information)
             tbEvent.Select()
         ElseIf tbTooltip.Text.Trim.Contains("""") Then
-            MsgBox(Nosa("tooltip_quote"), MsgBoxStyle.Information)
+            MsgBox(LangText("tooltip_quote"), MsgBoxStyle.Information)
             tbTooltip.Select()
-        ElseIf Me.Text = Nosa("new_event") OrElse clickedEvent <> nEvent Then
+        ElseIf Me.Text = LangText("new_event") OrElse clickedEvent <> nEvent Then
             Dim xDoc As New Xml.XmlDocument
             xDoc.Load(dataFile)
             If Not xDoc.SelectSingleNode("/DTC_DATA/*[@text = """ & currentLabel & """]").SelectSingleNode("*[@name = """ & nEvent & """]") Is Nothing Then
-                MsgBox(Nosa("event_exist"), MsgBoxStyle.Information)
+                MsgBox(LangText("event_exist"), MsgBoxStyle.Information)
                 tbEvent.Select()
             Else
                 Exit Function
@@ -232,9 +232,9 @@ Public Class EventEditor
 
     Private Sub NewEvent()
         If Not startPath Like "*Debug" Then On Error Resume Next
-        Me.Text = Nosa("new_event")
-        tbEvent.Text = Nosa("new_event")
-        tbTooltip.Text = Nosa("new_event")
+        Me.Text = LangText("new_event")
+        tbEvent.Text = LangText("new_event")
+        tbTooltip.Text = LangText("new_event")
         ' New events default to a month ago at midnight. Only the time of day of dtpT is used.
         dtpD.Value = Now.AddMonths(-1)
         dtpT.Value = New Date(2000, 1, 1, 0, 0, 0)
@@ -264,7 +264,7 @@ Public Class EventEditor
         ' At least one unit must stay checked. Re-checking the sender raises this event again, and
         ' that second pass reaches DispElements.
         If cbYears.Checked = False AndAlso cbMonths.Checked = False AndAlso cbWeeks.Checked = False AndAlso cbDays.Checked = False AndAlso cbHours.Checked = False AndAlso cbMins.Checked = False AndAlso cbSeconds.Checked = False Then
-            MsgBox(Nosa("check_one"), MsgBoxStyle.Information)
+            MsgBox(LangText("check_one"), MsgBoxStyle.Information)
             DirectCast(sender, CheckBox).Checked = True
         Else
             DispElements()
@@ -289,7 +289,7 @@ Public Class EventEditor
             l1Y.Parent = pEPreview
             l1Y.Name = "llY"
             l1Y.AutoSize = True
-            l1Y.Text = Nosa("years1")
+            l1Y.Text = LangText("years1")
             ' Rows stack below the splitter, one per checked unit, each lTime.Height + 2 tall.
             ' With the designer width of 267 the name ends at x 132 and the value starts at 134,
             ' leaving the 1 px vertical line at x 133 in the gap.
@@ -311,7 +311,7 @@ Public Class EventEditor
             l1MO.Parent = pEPreview
             l1MO.Name = "llMo"
             l1MO.AutoSize = True
-            l1MO.Text = Nosa("month1")
+            l1MO.Text = LangText("month1")
             l1MO.Location = New Point((pEPreview.Width - 2) / 2 - l1MO.Width, lSplittor.Top + lSplittor.Height + 2 + (lTime.Height + 2) * counter)
             Dim l1MOV As New Label
             l1MOV.Parent = pEPreview
@@ -328,7 +328,7 @@ Public Class EventEditor
             l1W.Parent = pEPreview
             l1W.Name = "llW"
             l1W.AutoSize = True
-            l1W.Text = Nosa("weeks2")
+            l1W.Text = LangText("weeks2")
             l1W.Location = New Point((pEPreview.Width - 2) / 2 - l1W.Width, lSplittor.Top + lSplittor.Height + 2 + (lTime.Height + 2) * counter)
             Dim l1WV As New Label
             l1WV.Parent = pEPreview
@@ -345,7 +345,7 @@ Public Class EventEditor
             l1D.Parent = pEPreview
             l1D.Name = "llD"
             l1D.AutoSize = True
-            l1D.Text = Nosa("days2")
+            l1D.Text = LangText("days2")
             l1D.Location = New Point((pEPreview.Width - 2) / 2 - l1D.Width, lSplittor.Top + lSplittor.Height + 2 + (lTime.Height + 2) * counter)
             Dim l1DV As New Label
             l1DV.Parent = pEPreview
@@ -363,7 +363,7 @@ Public Class EventEditor
             l1H.Parent = pEPreview
             l1H.Name = "llH"
             l1H.AutoSize = True
-            l1H.Text = Nosa("hours2")
+            l1H.Text = LangText("hours2")
             l1H.Location = New Point((pEPreview.Width - 2) / 2 - l1H.Width, lSplittor.Top + lSplittor.Height + 2 + (lTime.Height + 2) * counter)
             Dim l1HV As New Label
             l1HV.Parent = pEPreview
@@ -380,7 +380,7 @@ Public Class EventEditor
             l1Mi.Parent = pEPreview
             l1Mi.Name = "llMi"
             l1Mi.AutoSize = True
-            l1Mi.Text = Nosa("mins3")
+            l1Mi.Text = LangText("mins3")
             l1Mi.Location = New Point((pEPreview.Width - 2) / 2 - l1Mi.Width, lSplittor.Top + lSplittor.Height + 2 + (lTime.Height + 2) * counter)
             Dim l1MiV As New Label
             l1MiV.Parent = pEPreview
@@ -397,7 +397,7 @@ Public Class EventEditor
             l1S.Parent = pEPreview
             l1S.Name = "llS"
             l1S.AutoSize = True
-            l1S.Text = Nosa("secs1")
+            l1S.Text = LangText("secs1")
             l1S.Location = New Point((pEPreview.Width - 2) / 2 - l1S.Width, lSplittor.Top + lSplittor.Height + 2 + (lTime.Height + 2) * counter)
             Dim l1SV As New Label
             l1SV.Parent = pEPreview

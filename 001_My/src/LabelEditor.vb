@@ -39,7 +39,7 @@ Public Class LabelEditor
                 REM se c'è testo
                 If ctrl.AccessibleDescription.Length > 0 Then
                     REM setto subito il testo
-                    ctrl.Text = SelfService.Nosa(ctrl.AccessibleDescription)
+                    ctrl.Text = SelfService.LangText(ctrl.AccessibleDescription)
                 End If
 
             End If
@@ -49,7 +49,7 @@ Public Class LabelEditor
                 REM se c'è testo
                 If ctrl.AccessibleName.Length > 0 Then
                     REM setto il tooltip
-                    tt.SetToolTip(ctrl, SelfService.Nosa(ctrl.AccessibleName))
+                    tt.SetToolTip(ctrl, SelfService.LangText(ctrl.AccessibleName))
                 End If
 
             End If
@@ -64,7 +64,7 @@ Public Class LabelEditor
                         REM se c'è testo
                         If c.AccessibleDescription.Length > 0 Then
                             REM setto subito il testo
-                            c.Text = SelfService.Nosa(c.AccessibleDescription)
+                            c.Text = SelfService.LangText(c.AccessibleDescription)
                         End If
 
                     End If
@@ -187,7 +187,7 @@ Public Class LabelEditor
                 thisItem = LabelsManager.tlv.SelectedItems(0)
 
                 REM carica i parametri
-                Me.Text = SelfService.Nosa("edit_label") & thisItem.Text
+                Me.Text = SelfService.LangText("edit_label") & thisItem.Text
                 tbText.Text = thisItem.Text
                 tbTooltip.Text = thisItem.ToolTipText
                 cbFNL.Text = thisItem.Font.Name
@@ -242,9 +242,9 @@ Public Class LabelEditor
             Case "N"
 
                 REM testi di default
-                Me.Text = SelfService.Nosa("new_label")
-                tbText.Text = SelfService.Nosa("my_events")
-                tbTooltip.Text = SelfService.Nosa("my_events")
+                Me.Text = SelfService.LangText("new_label")
+                tbText.Text = SelfService.LangText("my_events")
+                tbTooltip.Text = SelfService.LangText("my_events")
 
                 REM carica i parametri predefiniti
                 Call LoadDefaults()
@@ -395,7 +395,7 @@ Public Class LabelEditor
         REM salva solo se c'è il testo
         tText = tbText.Text.Trim
         If tText.Length < 1 Then
-            MsgBox(SelfService.Nosa("lost_text"), MsgBoxStyle.Information)
+            MsgBox(SelfService.LangText("lost_text"), MsgBoxStyle.Information)
             tbText.Select()
             Exit Sub
         End If
@@ -404,14 +404,14 @@ Public Class LabelEditor
         If tText.Contains(Chr(34)) = True Then
             ' A double quote is refused because the text is later placed inside double quotes in
             ' the XPath queries on the data file, where it would end the literal.
-            MsgBox(SelfService.Nosa("text_quote"), MsgBoxStyle.Information)
+            MsgBox(SelfService.LangText("text_quote"), MsgBoxStyle.Information)
             tbText.Select()
             Exit Sub
         End If
 
         REM Salva solo se non ci sono apici
         If tbTooltip.Text.Trim.Contains(Chr(34)) = True Then
-            MsgBox(SelfService.Nosa("tooltip_quote"), MsgBoxStyle.Information)
+            MsgBox(SelfService.LangText("tooltip_quote"), MsgBoxStyle.Information)
             tbTooltip.Select()
             Exit Sub
         End If
@@ -427,12 +427,12 @@ Public Class LabelEditor
 
         REM controlla se esiste un'entry uguale
         '-----------------------------------------
-        If Me.Text = SelfService.Nosa("new_label") Then
+        If Me.Text = SelfService.LangText("new_label") Then
 
             REM se c'è un nodo con lo stesso text esce
             If Not xdc.SelectSingleNode("/DTC_DATA/*[@text = """ & tText & """]") Is Nothing Then
 
-                MsgBox(SelfService.Nosa("label_exist"), MsgBoxStyle.Information)
+                MsgBox(SelfService.LangText("label_exist"), MsgBoxStyle.Information)
                 tbText.Select()
                 Exit Sub
 
@@ -460,7 +460,7 @@ Public Class LabelEditor
                 For Each itemX As ListViewItem In LabelsManager.tlv.Items
                     If itemX.Text = tText Then
                         'nome duplicato
-                        MsgBox(SelfService.Nosa("label_exist"), MsgBoxStyle.Information)
+                        MsgBox(SelfService.LangText("label_exist"), MsgBoxStyle.Information)
                         tbText.Select()
                         Exit Sub
                     End If
@@ -492,7 +492,7 @@ Public Class LabelEditor
 
         REM inserisce l'ordine dalla numerazione degli elementi
         REM-----------------------------------------------------------
-        If Me.Text = SelfService.Nosa("new_label") Then
+        If Me.Text = SelfService.LangText("new_label") Then
             REM serve solo per i nuovi            
             xde.SetAttribute("order", (xdc.Item("DTC_DATA").ChildNodes.Count - 1).ToString)
         End If

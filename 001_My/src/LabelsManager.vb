@@ -14,12 +14,12 @@ Public Class LabelsManager
     Private Sub LoadLangText()
         If Not startPath Like "*Debug" Then On Error Resume Next
 
-        Me.Text = Nosa(Me.AccessibleDescription)
+        Me.Text = LangText(Me.AccessibleDescription)
         For Each c As Control In Me.Controls
-            If c.AccessibleDescription IsNot Nothing AndAlso c.AccessibleDescription.Length > 0 Then c.Text = Nosa(c.AccessibleDescription)
+            If c.AccessibleDescription IsNot Nothing AndAlso c.AccessibleDescription.Length > 0 Then c.Text = LangText(c.AccessibleDescription)
         Next
         For Each cH As ColumnHeader In tlv.Columns
-            cH.Text = Nosa(cH.Tag.ToString)
+            cH.Text = LangText(cH.Tag.ToString)
         Next
         ' The buttons size to their texts and follow each other BS apart.
         bEdit.Left = bNew.Left + bNew.Width + BS
@@ -50,7 +50,7 @@ Public Class LabelsManager
         If Not startPath Like "*Debug" Then On Error Resume Next
 
         If sender IsNot bNew AndAlso tlv.SelectedItems.Count < 1 Then
-            MsgBox(Nosa("sel_label"), MsgBoxStyle.Information)
+            MsgBox(LangText("sel_label"), MsgBoxStyle.Information)
             Exit Sub
         End If
         Select Case CType(sender, Control).Name
@@ -63,10 +63,10 @@ Public Class LabelsManager
             Case "bDel"
                 ' LabelEditor numbers a new label from the last one, so one must stay.
                 If tlv.Items.Count < 2 Then
-                    MsgBox(Nosa("last_label"), MsgBoxStyle.Information)
+                    MsgBox(LangText("last_label"), MsgBoxStyle.Information)
                     Exit Sub
                 End If
-                If MsgBox(Nosa("del_label_p"), MsgBoxStyle.Question Or MsgBoxStyle.YesNo) <> MsgBoxResult.Yes Then Exit Sub
+                If MsgBox(LangText("del_label_p"), MsgBoxStyle.Question Or MsgBoxStyle.YesNo) <> MsgBoxResult.Yes Then Exit Sub
                 Dim xdc As New Xml.XmlDocument
                 xdc.Load(dataFile)
                 xdc.Item("DTC_DATA").RemoveChild(xdc.SelectSingleNode("/DTC_DATA/*[@text = """ & tlv.SelectedItems(0).Text & """]"))

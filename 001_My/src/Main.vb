@@ -31,7 +31,7 @@ Public Class Main
     End Sub
 
     ''' <summary>
-    ''' Loads lang\[code].xml beside the program into xd; Nosa reads its root. An empty lang
+    ''' Loads lang\[code].xml beside the program into xd; LangText reads its root. An empty lang
     ''' setting means English.
     ''' </summary>
     Friend Sub LoadLangFile()
@@ -49,8 +49,8 @@ Public Class Main
         Dim xdc As New Xml.XmlDocument
         xdc.AppendChild(xdc.CreateXmlDeclaration("1.0", "utf-8", Nothing))
         Dim xe As Xml.XmlElement = xdc.AppendChild(xdc.CreateElement("DTC_DATA")).AppendChild(xdc.CreateElement("L1"))
-        xe.SetAttribute("text", Nosa("my_events"))
-        xe.SetAttribute("tooltip", Nosa("my_events"))
+        xe.SetAttribute("text", LangText("my_events"))
+        xe.SetAttribute("tooltip", LangText("my_events"))
         xe.SetAttribute("font_name", My.Settings.l_fn)
         xe.SetAttribute("font_size", My.Settings.l_fs.ToString)
         xe.SetAttribute("bgcolor", My.Settings.l_bcolor.ToString)
@@ -65,7 +65,7 @@ Public Class Main
         Me.Text = EFN
         For Each items As ToolStripItemCollection In New ToolStripItemCollection() {ms.Items, cms.Items}
             For Each tsi As ToolStripItem In items
-                If tsi.AccessibleDescription IsNot Nothing AndAlso tsi.AccessibleDescription.Length > 0 Then tsi.Text = Nosa(tsi.AccessibleDescription)
+                If tsi.AccessibleDescription IsNot Nothing AndAlso tsi.AccessibleDescription.Length > 0 Then tsi.Text = LangText(tsi.AccessibleDescription)
             Next
         Next
         For Each tsi As ToolStripMenuItem In tsmiLang.DropDownItems
@@ -213,7 +213,7 @@ Public Class Main
                 Dim lc As New Label, lv As New Label
                 lc.Name = units(i, 2)
                 lc.AutoSize = True
-                lc.Text = Nosa(units(i, 1))
+                lc.Text = LangText(units(i, 1))
                 p.Controls.Add(lc)
                 lc.Location = New Point((p.Width - 2) / 2 - lc.Width, lHL.Top + lHL.Height + 2 + (lTime.Height + 2) * n)
                 lv.Name = units(i, 2) & "V"
@@ -300,7 +300,7 @@ Public Class Main
                 Me.Tag = "DUP"
                 EventEditor.ShowDialog(Me)
             Case "tsmiDelete"
-                If MsgBox(Nosa("del_event_p"), MsgBoxStyle.Question Or MsgBoxStyle.YesNo) <> MsgBoxResult.Yes Then Exit Sub
+                If MsgBox(LangText("del_event_p"), MsgBoxStyle.Question Or MsgBoxStyle.YesNo) <> MsgBoxResult.Yes Then Exit Sub
                 Dim xdc As New Xml.XmlDocument
                 xdc.Load(dataFile)
                 Dim xl As Xml.XmlNode = xdc.SelectSingleNode("/DTC_DATA/*[@text = """ & currentLabel & """]")

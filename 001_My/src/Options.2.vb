@@ -177,7 +177,7 @@ Partial Public Class Options
         ms.minutes = CInt(nudMi.Value)                 'up to minute
         ' Saved before the timers are updated, so the intervals read the values just written.
         My.Settings.Save()
-        MsgBox(SelfService.Nosa("save_succ"), MsgBoxStyle.Information)
+        MsgBox(SelfService.LangText("save_succ"), MsgBoxStyle.Information)
         ' Refresh is stored in seconds and Interval is in milliseconds, e.g. 5 gives 5000.
         ' Timer.Interval rejects 0, so nudRef has to stay at 1 or more.
         Main.t.Interval = My.Settings.refresh * 1000
@@ -317,7 +317,7 @@ Partial Public Class Options
         ' At least one time unit must stay checked. Re-checking the sender raises CheckedChanged
         ' again, and that pass reaches DispElements.
         If Not cbYears.Checked AndAlso Not cbMonths.Checked AndAlso Not cbWeeks.Checked AndAlso Not cbDays.Checked AndAlso Not cbHours.Checked AndAlso Not cbMins.Checked AndAlso Not cbSeconds.Checked Then
-            MsgBox(SelfService.Nosa("check_one"), MsgBoxStyle.Information)
+            MsgBox(SelfService.LangText("check_one"), MsgBoxStyle.Information)
             DirectCast(sender, CheckBox).Checked = True
             Exit Sub
         End If

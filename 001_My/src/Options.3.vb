@@ -37,7 +37,7 @@ Partial Public Class Options
             ly.Parent = pEPreview
             ly.Name = "llY"
             ly.AutoSize = True
-            ly.Text = Nosa("years1")
+            ly.Text = LangText("years1")
             ' The caption is right-aligned to the panel's centre line. Its Width is only valid
             ' after AutoSize and Text are set, so those must come first. Row n sits below the
             ' splitter: with lSplittor.Top 20, Height 1 and lTime.Height 15, row 0 is at 23 and
@@ -61,7 +61,7 @@ Partial Public Class Options
             lm.Parent = pEPreview
             lm.Name = "llMo"
             lm.AutoSize = True
-            lm.Text = Nosa("month1")
+            lm.Text = LangText("month1")
             lm.Location = New Point((pEPreview.Width - 2) / 2 - lm.Width, lSplittor.Top + lSplittor.Height + 2 + (lTime.Height + 2) * n)
 
             Dim lmv As New Label
@@ -80,7 +80,7 @@ Partial Public Class Options
             lw.Parent = pEPreview
             lw.Name = "llW"
             lw.AutoSize = True
-            lw.Text = Nosa("weeks2")
+            lw.Text = LangText("weeks2")
             lw.Location = New Point((pEPreview.Width - 2) / 2 - lw.Width, lSplittor.Top + lSplittor.Height + 2 + (lTime.Height + 2) * n)
 
             Dim lwv As New Label
@@ -97,7 +97,7 @@ Partial Public Class Options
             ld.Parent = pEPreview
             ld.Name = "llD"
             ld.AutoSize = True
-            ld.Text = Nosa("days2")
+            ld.Text = LangText("days2")
             ld.Location = New Point((pEPreview.Width - 2) / 2 - ld.Width, lSplittor.Top + lSplittor.Height + 2 + (lTime.Height + 2) * n)
 
             Dim ldv As New Label
@@ -114,7 +114,7 @@ Partial Public Class Options
             lh.Parent = pEPreview
             lh.Name = "llH"
             lh.AutoSize = True
-            lh.Text = Nosa("hours2")
+            lh.Text = LangText("hours2")
             lh.Location = New Point((pEPreview.Width - 2) / 2 - lh.Width, lSplittor.Top + lSplittor.Height + 2 + (lTime.Height + 2) * n)
 
             Dim lhv As New Label
@@ -131,7 +131,7 @@ Partial Public Class Options
             lmi.Parent = pEPreview
             lmi.Name = "llMi"
             lmi.AutoSize = True
-            lmi.Text = Nosa("mins3")
+            lmi.Text = LangText("mins3")
             lmi.Location = New Point((pEPreview.Width - 2) / 2 - lmi.Width, lSplittor.Top + lSplittor.Height + 2 + (lTime.Height + 2) * n)
 
             Dim lmiv As New Label
@@ -148,7 +148,7 @@ Partial Public Class Options
             ls.Parent = pEPreview
             ls.Name = "llS"
             ls.AutoSize = True
-            ls.Text = Nosa("secs1")
+            ls.Text = LangText("secs1")
             ls.Location = New Point((pEPreview.Width - 2) / 2 - ls.Width, lSplittor.Top + lSplittor.Height + 2 + (lTime.Height + 2) * n)
 
             Dim lsv As New Label
@@ -280,15 +280,15 @@ Partial Public Class Options
     ''' </summary>
     Private Sub LoadLangText()
         If Not Declarer.startPath Like "*Debug" Then On Error Resume Next
-        Me.Text = Nosa(Me.AccessibleDescription)
+        Me.Text = LangText(Me.AccessibleDescription)
 
         Dim max As Integer, i As Integer
 
         For Each Itm As Control In Me.Controls
-            If Itm.AccessibleDescription IsNot Nothing AndAlso Itm.AccessibleDescription.Length > 0 Then Itm.Text = Nosa(Itm.AccessibleDescription)
+            If Itm.AccessibleDescription IsNot Nothing AndAlso Itm.AccessibleDescription.Length > 0 Then Itm.Text = LangText(Itm.AccessibleDescription)
             If TypeOf Itm Is Panel Then
                 For Each pItm As Control In Itm.Controls
-                    If pItm.AccessibleDescription IsNot Nothing AndAlso pItm.AccessibleDescription.Length > 0 Then pItm.Text = Nosa(pItm.AccessibleDescription)
+                    If pItm.AccessibleDescription IsNot Nothing AndAlso pItm.AccessibleDescription.Length > 0 Then pItm.Text = LangText(pItm.AccessibleDescription)
                 Next
             End If
         Next

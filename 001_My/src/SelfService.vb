@@ -6,7 +6,7 @@ Friend Module SelfService
 
         Dim netVersion As String = String.Empty
         Dim wc As New Net.WebClient
-        Dim log As String = Nosa("cannot_connect") + vbCrLf + vbCrLf + Nosa("set_proxy")
+        Dim log As String = LangText("cannot_connect") + vbCrLf + vbCrLf + LangText("set_proxy")
         Try
             netVersion = wc.DownloadString(My.Settings.u_ver)
 
@@ -15,13 +15,13 @@ Friend Module SelfService
             If netVersion.Length > 2 AndAlso netVersion.Length < 10 Then
                 ' Any version other than "9.0" counts as newer.
                 If netVersion <> "9.0" Then
-                    If MsgBox(Nosa("new_ver_found"), MsgBoxStyle.OkCancel + MsgBoxStyle.Question + MsgBoxStyle.MsgBoxSetForeground) = MsgBoxResult.Ok Then
+                    If MsgBox(LangText("new_ver_found"), MsgBoxStyle.OkCancel + MsgBoxStyle.Question + MsgBoxStyle.MsgBoxSetForeground) = MsgBoxResult.Ok Then
                         OpenRes(My.Settings.u_updates)
                         OpenRes(My.Settings.u_installer)
                         Application.Exit()
                     End If
                 ElseIf Not silent Then
-                    MsgBox(Nosa("no_new_ver"), MsgBoxStyle.Information)
+                    MsgBox(LangText("no_new_ver"), MsgBoxStyle.Information)
                 End If
 
             ElseIf Not silent Then
@@ -49,7 +49,7 @@ Friend Module SelfService
 
     End Sub
 
-    Function Nosa(ByVal entry As String) As String
+    Function LangText(ByVal entry As String) As String
         Dim str As String
 
         On Error Resume Next

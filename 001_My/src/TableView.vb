@@ -55,10 +55,10 @@ Public Class TableView
           'If the date is more past or future
           If pDate < Now Then
             'Add type
-            li.SubItems.Add(SelfService.Nosa("past"))
+            li.SubItems.Add(SelfService.LangText("past"))
           Else
             'Add type
-            li.SubItems.Add(SelfService.Nosa("future"))
+            li.SubItems.Add(SelfService.LangText("future"))
           End If
 
           'Add date
@@ -130,7 +130,7 @@ Public Class TableView
     If CDate(l.Tag) < Now Then
       ' This only turns a future row into a past one once its moment has gone by; a past row is
       ' never changed back.
-      l.SubItems(2).Text = SelfService.Nosa("past")
+      l.SubItems(2).Text = SelfService.LangText("past")
     End If
 
     'Set from seconds
@@ -222,18 +222,18 @@ Public Class TableView
     ' All three buttons need at least one row.
     If Me.tlv.Items.Count < 1 Then
       'No event
-      MsgBox(SelfService.Nosa("no_event"), MsgBoxStyle.Information)
+      MsgBox(SelfService.LangText("no_event"), MsgBoxStyle.Information)
     Else
       'Choose function
       Select Case sLabel.Name
         Case "lDel" 'Batch delete
           If Me.tlv.SelectedItems.Count < 1 Then
             'No selected event
-            MsgBox(SelfService.Nosa("sel_event"), MsgBoxStyle.Information)
+            MsgBox(SelfService.LangText("sel_event"), MsgBoxStyle.Information)
             Exit Sub
           Else
             'Delete selected events
-            rDel = MsgBox(SelfService.Nosa("del_events_p"), MsgBoxStyle.Question Or MsgBoxStyle.YesNoCancel)
+            rDel = MsgBox(SelfService.LangText("del_events_p"), MsgBoxStyle.Question Or MsgBoxStyle.YesNoCancel)
             ' Both No and Cancel leave the data file untouched.
             If rDel <> MsgBoxResult.Yes Then Exit Sub
 
@@ -258,13 +258,13 @@ Public Class TableView
           End If
           Exit Sub
         Case "lExport" 'Export file
-          Call SelfService.WaitPrompt(SelfService.Nosa("exp_events"), Me, Me.lProgress)
+          Call SelfService.WaitPrompt(SelfService.LangText("exp_events"), Me, Me.lProgress)
           'Export
           Call Me.Export()
           Call SelfService.AfterPrompt(Me, Me.lProgress)
           Exit Sub
         Case "lFind" 'Find
-          Dim strFind As String = InputBox(SelfService.Nosa("input_event")).Trim.ToLower
+          Dim strFind As String = InputBox(SelfService.LangText("input_event")).Trim.ToLower
           If strFind.Length < 1 Then Exit Sub
 
           'Find
@@ -284,7 +284,7 @@ Public Class TableView
           Next
           If Me.tlv.SelectedItems.Count < 1 Then
             'Not found
-            MsgBox(SelfService.Nosa("no_event_found"), MsgBoxStyle.Information)
+            MsgBox(SelfService.LangText("no_event_found"), MsgBoxStyle.Information)
           Else
             ' Scrolls so that the first match is shown at the top.
             Me.tlv.TopItem = lItem
@@ -312,7 +312,7 @@ Public Class TableView
 
     'Localize
     'Form
-    Me.Text = SelfService.Nosa(Me.AccessibleDescription)
+    Me.Text = SelfService.LangText(Me.AccessibleDescription)
 
     'Controls
     For Each c As Control In Me.Controls
@@ -320,7 +320,7 @@ Public Class TableView
       If c.AccessibleDescription IsNot Nothing Then
         ' Controls with an empty description, such as lNow, keep their own text.
         If c.AccessibleDescription.Length > 0 Then
-          c.Text = SelfService.Nosa(c.AccessibleDescription)
+          c.Text = SelfService.LangText(c.AccessibleDescription)
         End If
       End If
     Next
@@ -329,7 +329,7 @@ Public Class TableView
     For Each cH As ColumnHeader In Me.tlv.Columns
       If cH.Tag IsNot Nothing Then
         If cH.Tag.ToString.Length > 0 Then
-          cH.Text = SelfService.Nosa(cH.Tag.ToString)
+          cH.Text = SelfService.LangText(cH.Tag.ToString)
         End If
       End If
     Next
@@ -378,7 +378,7 @@ Public Class TableView
 
     Dim sFD As New SaveFileDialog
     With sFD
-      .Filter = SelfService.Nosa("ams_filter")
+      .Filter = SelfService.LangText("ams_filter")
       .FileName = "ExportedEvents_" & Format(Now, "yyyyMMdd")
     End With
 
@@ -394,7 +394,7 @@ Public Class TableView
           Kill(strFile)
           'Check if file is exists (opening somewhere)
           If FileIO.FileSystem.FileExists(strFile) Then
-            MsgBox(SelfService.Nosa("in_use"), MsgBoxStyle.Information)
+            MsgBox(SelfService.LangText("in_use"), MsgBoxStyle.Information)
             Exit Sub
           End If
           ' Kill fails when there is no such file yet, which is no error of the export.
@@ -404,7 +404,7 @@ Public Class TableView
           oExcel = CreateObject("Excel.Application")
           ' If Excel cannot be created, the error is skipped and oExcel stays Nothing.
           If oExcel Is Nothing Then
-            MsgBox(SelfService.Nosa("excel"), MsgBoxStyle.Exclamation)
+            MsgBox(SelfService.LangText("excel"), MsgBoxStyle.Exclamation)
             Exit Sub
           End If
 
@@ -458,7 +458,7 @@ Public Class TableView
             Case Else
 ' InputBox also returns an empty string on Cancel, so the prompt repeats until something is
 ' entered.
-RedoSeparate:           strSeparator = InputBox(SelfService.Nosa("separator_common"), , "{Tab}")
+RedoSeparate:           strSeparator = InputBox(SelfService.LangText("separator_common"), , "{Tab}")
               'Check if blank
               If strSeparator.Length < 1 Then GoTo RedoSeparate 'Make user decide
               'Check tab position
@@ -499,7 +499,7 @@ RedoSeparate:           strSeparator = InputBox(SelfService.Nosa("separator_comm
         End If
 
         If Err.Number <> 0 Then MsgBox(Err.Description, MsgBoxStyle.Exclamation) : Exit Sub
-        MsgBox(SelfService.Nosa("exported_events"), MsgBoxStyle.Information)
+        MsgBox(SelfService.LangText("exported_events"), MsgBoxStyle.Information)
       Case Else
     End Select
   End Sub

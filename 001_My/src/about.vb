@@ -39,15 +39,15 @@ Public Class About
 
     Private Sub LoadLangText()
         If Not Declarer.startPath Like "*Debug" Then On Error Resume Next
-        Me.Text = Nosa("about") + "Date Time Counter"
-        lMember.Text = Nosa("ph_solution")
-        lVer.Text = Nosa("version") + "9.0 (" + Nosa("build") + "056)"
-        lCopyright.Text = Nosa("copyright") + Declarer.copyright + " ZaldaNor Software Limited. " + Nosa("rights")
-        tt.SetToolTip(pbCompLogo, Nosa("comp_home"))
-        tt.SetToolTip(pbProdLogo, Nosa("prod_home"))
+        Me.Text = LangText("about") + "Date Time Counter"
+        lMember.Text = LangText("ph_solution")
+        lVer.Text = LangText("version") + "9.0 (" + LangText("build") + "056)"
+        lCopyright.Text = LangText("copyright") + Declarer.copyright + " ZaldaNor Software Limited. " + LangText("rights")
+        tt.SetToolTip(pbCompLogo, LangText("comp_home"))
+        tt.SetToolTip(pbProdLogo, LangText("prod_home"))
         ' The lookup key comes from AccessibleDescription ("donate"), so editing that property
         ' changes the text.
-        llDonate.Text = "# " + Nosa(llDonate.AccessibleDescription) + " #"
+        llDonate.Text = "# " + LangText(llDonate.AccessibleDescription) + " #"
         ' Keeps the company logo 3 pixels inside the panel's right edge. For example, a 132-wide
         ' logo in the 675-wide panel gets Left = 540.
         pbCompLogo.Left = p.Width - pbCompLogo.Width - 3        ' for languages select
