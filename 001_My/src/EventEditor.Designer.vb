@@ -50,7 +50,7 @@ Partial Class EventEditor
         Me.lTC = New System.Windows.Forms.Label
         Me.pEPreview = New System.Windows.Forms.Panel
         Me.lVL = New System.Windows.Forms.Label
-        Me.lSplittor = New System.Windows.Forms.Label
+        Me.lHL = New System.Windows.Forms.Label
         Me.lTime = New System.Windows.Forms.Label
         Me.lEventP = New System.Windows.Forms.Label
         Me.lDate = New System.Windows.Forms.Label
@@ -449,7 +449,7 @@ Partial Class EventEditor
         '
         Me.pEPreview.BackColor = System.Drawing.Color.FromArgb(CType(CType(79, Byte), Integer), CType(CType(129, Byte), Integer), CType(CType(189, Byte), Integer))
         Me.pEPreview.Controls.Add(Me.lVL)
-        Me.pEPreview.Controls.Add(Me.lSplittor)
+        Me.pEPreview.Controls.Add(Me.lHL)
         Me.pEPreview.Controls.Add(Me.lTime)
         Me.pEPreview.Controls.Add(Me.lEventP)
         Me.pEPreview.Controls.Add(Me.lDate)
@@ -467,13 +467,13 @@ Partial Class EventEditor
         Me.lVL.Size = New System.Drawing.Size(1, 1000)
         Me.lVL.TabIndex = 187
         '
-        'lSplittor
+        'lHL
         '
-        Me.lSplittor.BackColor = System.Drawing.Color.White
-        Me.lSplittor.Location = New System.Drawing.Point(-346, 72)
-        Me.lSplittor.Name = "lSplittor"
-        Me.lSplittor.Size = New System.Drawing.Size(1000, 1)
-        Me.lSplittor.TabIndex = 186
+        Me.lHL.BackColor = System.Drawing.Color.White
+        Me.lHL.Location = New System.Drawing.Point(-346, 72)
+        Me.lHL.Name = "lHL"
+        Me.lHL.Size = New System.Drawing.Size(1000, 1)
+        Me.lHL.TabIndex = 186
         '
         'lTime
         '
@@ -1053,7 +1053,7 @@ Partial Class EventEditor
     Friend WithEvents lDisp As System.Windows.Forms.Label
     Friend WithEvents pEPreview As System.Windows.Forms.Panel
     Friend WithEvents lVL As System.Windows.Forms.Label
-    Friend WithEvents lSplittor As System.Windows.Forms.Label
+    Friend WithEvents lHL As System.Windows.Forms.Label
     Friend WithEvents lTime As System.Windows.Forms.Label
     Friend WithEvents lEventP As System.Windows.Forms.Label
     Friend WithEvents lDate As System.Windows.Forms.Label

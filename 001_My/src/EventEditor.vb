@@ -293,7 +293,7 @@ Public Class EventEditor
             ' Rows stack below the splitter, one per checked unit, each lTime.Height + 2 tall.
             ' With the designer width of 267 the name ends at x 132 and the value starts at 134,
             ' leaving the 1 px vertical line at x 133 in the gap.
-            l1Y.Location = New Point((pEPreview.Width - 2) / 2 - l1Y.Width, lSplittor.Top + lSplittor.Height + 2 + (lTime.Height + 2) * counter)
+            l1Y.Location = New Point((pEPreview.Width - 2) / 2 - l1Y.Width, lHL.Top + lHL.Height + 2 + (lTime.Height + 2) * counter)
             Dim l1YV As New Label
             l1YV.Parent = pEPreview
             l1YV.Name = "llYV"
@@ -312,7 +312,7 @@ Public Class EventEditor
             l1MO.Name = "llMo"
             l1MO.AutoSize = True
             l1MO.Text = LangText("month1")
-            l1MO.Location = New Point((pEPreview.Width - 2) / 2 - l1MO.Width, lSplittor.Top + lSplittor.Height + 2 + (lTime.Height + 2) * counter)
+            l1MO.Location = New Point((pEPreview.Width - 2) / 2 - l1MO.Width, lHL.Top + lHL.Height + 2 + (lTime.Height + 2) * counter)
             Dim l1MOV As New Label
             l1MOV.Parent = pEPreview
             l1MOV.Name = "llMoV"
@@ -329,7 +329,7 @@ Public Class EventEditor
             l1W.Name = "llW"
             l1W.AutoSize = True
             l1W.Text = LangText("weeks2")
-            l1W.Location = New Point((pEPreview.Width - 2) / 2 - l1W.Width, lSplittor.Top + lSplittor.Height + 2 + (lTime.Height + 2) * counter)
+            l1W.Location = New Point((pEPreview.Width - 2) / 2 - l1W.Width, lHL.Top + lHL.Height + 2 + (lTime.Height + 2) * counter)
             Dim l1WV As New Label
             l1WV.Parent = pEPreview
             l1WV.Name = "llWV"
@@ -346,7 +346,7 @@ Public Class EventEditor
             l1D.Name = "llD"
             l1D.AutoSize = True
             l1D.Text = LangText("days2")
-            l1D.Location = New Point((pEPreview.Width - 2) / 2 - l1D.Width, lSplittor.Top + lSplittor.Height + 2 + (lTime.Height + 2) * counter)
+            l1D.Location = New Point((pEPreview.Width - 2) / 2 - l1D.Width, lHL.Top + lHL.Height + 2 + (lTime.Height + 2) * counter)
             Dim l1DV As New Label
             l1DV.Parent = pEPreview
             l1DV.Name = "llDV"
@@ -364,7 +364,7 @@ Public Class EventEditor
             l1H.Name = "llH"
             l1H.AutoSize = True
             l1H.Text = LangText("hours2")
-            l1H.Location = New Point((pEPreview.Width - 2) / 2 - l1H.Width, lSplittor.Top + lSplittor.Height + 2 + (lTime.Height + 2) * counter)
+            l1H.Location = New Point((pEPreview.Width - 2) / 2 - l1H.Width, lHL.Top + lHL.Height + 2 + (lTime.Height + 2) * counter)
             Dim l1HV As New Label
             l1HV.Parent = pEPreview
             l1HV.Name = "llHV"
@@ -381,7 +381,7 @@ Public Class EventEditor
             l1Mi.Name = "llMi"
             l1Mi.AutoSize = True
             l1Mi.Text = LangText("mins3")
-            l1Mi.Location = New Point((pEPreview.Width - 2) / 2 - l1Mi.Width, lSplittor.Top + lSplittor.Height + 2 + (lTime.Height + 2) * counter)
+            l1Mi.Location = New Point((pEPreview.Width - 2) / 2 - l1Mi.Width, lHL.Top + lHL.Height + 2 + (lTime.Height + 2) * counter)
             Dim l1MiV As New Label
             l1MiV.Parent = pEPreview
             l1MiV.Name = "llMiV"
@@ -398,7 +398,7 @@ Public Class EventEditor
             l1S.Name = "llS"
             l1S.AutoSize = True
             l1S.Text = LangText("secs1")
-            l1S.Location = New Point((pEPreview.Width - 2) / 2 - l1S.Width, lSplittor.Top + lSplittor.Height + 2 + (lTime.Height + 2) * counter)
+            l1S.Location = New Point((pEPreview.Width - 2) / 2 - l1S.Width, lHL.Top + lHL.Height + 2 + (lTime.Height + 2) * counter)
             Dim l1SV As New Label
             l1SV.Parent = pEPreview
             l1SV.Name = "llSV"
@@ -461,7 +461,7 @@ Public Class EventEditor
             lEventP.Font = New Font(ff, CInt(nudFS.Value / 72 * 96), FontStyle.Bold, GraphicsUnit.Pixel)
             Dim edisp As String = String.Empty
             If xn Is Nothing Then edisp = .e_display Else edisp = xn.Attributes("display").Value
-            lSplittor.Visible = edisp.Contains("|HL|")
+            lHL.Visible = edisp.Contains("|HL|")
             lVL.Visible = edisp.Contains("|VL|")
             AdjustEventPreview()
             Dim findcolor As Boolean
@@ -478,7 +478,7 @@ Public Class EventEditor
             ' When no preset matches, the custom swatch takes the colour and the mark.
             If findcolor = False Then lCustColorFore.BackColor = Color.FromArgb(tc) : lCustColorFore.BorderStyle = BorderStyle.Fixed3D
             pEPreview.ForeColor = Color.FromArgb(tc)
-            lSplittor.BackColor = pEPreview.ForeColor
+            lHL.BackColor = pEPreview.ForeColor
             lVL.BackColor = pEPreview.ForeColor
             findcolor = False
             Dim bc As Integer
@@ -511,13 +511,13 @@ Public Class EventEditor
         lDate.Top = lEventP.Top + lEventP.Height + 2
         lTime.Left = (pEPreview.Width - lTime.Width) / 2
         lTime.Top = lDate.Top + lDate.Height + 2
-        lSplittor.Top = lTime.Top + lTime.Height + 2
+        lHL.Top = lTime.Top + lTime.Height + 2
         lVL.Top = lTime.Top + lTime.Height + 2
         ' This relies on child order. Indexes 0 to 4 are the five designer labels, and
         ' DispElements appends each unit as a name/value pair. Odd indexes from 5 are names, and
         ' the row is (i - 5) / 2, e.g. index 9 is row 2.
         For i As Integer = 5 To pEPreview.Controls.Count - 1 Step 2
-            pEPreview.Controls(i).Location = New Point((pEPreview.Width - 2) / 2 - pEPreview.Controls(i).Width, lSplittor.Top + lSplittor.Height + 2 + (lTime.Height + 2) * ((i - 5) / 2))
+            pEPreview.Controls(i).Location = New Point((pEPreview.Width - 2) / 2 - pEPreview.Controls(i).Width, lHL.Top + lHL.Height + 2 + (lTime.Height + 2) * ((i - 5) / 2))
         Next
         ' Each value label follows the name label just before it.
         For j As Integer = 6 To pEPreview.Controls.Count - 1 Step 2
@@ -530,7 +530,7 @@ Public Class EventEditor
         If Not startPath Like "*Debug" Then On Error Resume Next
         ' The height fits (Count - 5) / 2 rows below the splitter. For example, three units give
         ' 11 children and 3 rows of 17 px when lTime is 15 px tall.
-        pEPreview.Height = lSplittor.Top + lSplittor.Height + 2 + (lTime.Height + 2) * (pEPreview.Controls.Count - 5) / 2
+        pEPreview.Height = lHL.Top + lHL.Height + 2 + (lTime.Height + 2) * (pEPreview.Controls.Count - 5) / 2
         p.Height = pEPreview.Top + pEPreview.Height + 9
         ' The panel never ends above the last checkbox, even when the preview is short.
         If p.Height < cbVL.Top + cbVL.Height + 9 Then p.Height = cbVL.Top + cbVL.Height + 9
@@ -551,7 +551,7 @@ Public Class EventEditor
             ' it.
             lCustColorFore.BorderStyle = BorderStyle.None
             pEPreview.ForeColor = cc.BackColor
-            lSplittor.BackColor = cc.BackColor
+            lHL.BackColor = cc.BackColor
             lVL.BackColor = cc.BackColor
         ElseIf cc.Name Like "lEBC*" OrElse cc.Name = "lCustColorBack" Then
             p = pBackColor
@@ -576,7 +576,7 @@ Public Class EventEditor
                     p = pTextColor
                     l = lCustColorFore
                     pEPreview.ForeColor = cd.Color
-                    lSplittor.BackColor = cd.Color
+                    lHL.BackColor = cd.Color
                     lVL.BackColor = cd.Color
                 Case "llSelColorBack"
                     p = pBackColor
@@ -605,7 +605,7 @@ Public Class EventEditor
         If Not startPath Like "*Debug" Then On Error Resume Next
         Select Case DirectCast(sender, Control).Name
             Case "cbHL"
-                lSplittor.Visible = cbHL.Checked
+                lHL.Visible = cbHL.Checked
             Case "cbVL"
                 lVL.Visible = cbVL.Checked
         End Select

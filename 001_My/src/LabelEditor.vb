@@ -548,7 +548,7 @@ Public Class LabelEditor
     ''' This handles swatches for both text and background, including the two custom swatches. The
     ''' name prefix picks the panel: "lC*" cannot match "lLBC*" because the second letters differ.
     ''' </summary>
-    Private Sub PickColorLT(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lC1.Click, lC2.Click, lC3.Click, lC4.Click, lC5.Click, lC6.Click, lC7.Click, lC8.Click, lC9.Click, lC10.Click, lC11.Click, lC12.Click, lC13.Click, lC14.Click, lLBC5.Click, lLBC4.Click, lLBC3.Click, lLBC2.Click, lLBC14.Click, lLBC13.Click, lLBC12.Click, lLBC11.Click, lLBC10.Click, lLBC9.Click, lLBC8.Click, lLBC7.Click, lLBC6.Click, lLBC1.Click, lLTCustColor.Click, lLBCustColor.Click
+    Private Sub PickColor(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lC1.Click, lC2.Click, lC3.Click, lC4.Click, lC5.Click, lC6.Click, lC7.Click, lC8.Click, lC9.Click, lC10.Click, lC11.Click, lC12.Click, lC13.Click, lC14.Click, lLBC5.Click, lLBC4.Click, lLBC3.Click, lLBC2.Click, lLBC14.Click, lLBC13.Click, lLBC12.Click, lLBC11.Click, lLBC10.Click, lLBC9.Click, lLBC8.Click, lLBC7.Click, lLBC6.Click, lLBC1.Click, lLTCustColor.Click, lLBCustColor.Click
         If Not startPath Like "*Debug" Then
             On Error Resume Next
         End If
@@ -585,7 +585,7 @@ Public Class LabelEditor
 
     ''' <summary>
     ''' The chosen colour goes into the matching custom swatch, so a later click on that swatch
-    ''' reapplies it through PickColorLT.
+    ''' reapplies it through PickColor.
     ''' </summary>
     Private Sub lSelColor_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles llSelColorLT.LinkClicked, llSelColorLB.LinkClicked
         Dim hP As Panel

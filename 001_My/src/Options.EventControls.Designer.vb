@@ -41,7 +41,7 @@ Partial Class Options
     Friend WithEvents cbYears As System.Windows.Forms.CheckBox
     Friend WithEvents lDisp As System.Windows.Forms.Label
     Friend WithEvents pEPreview As System.Windows.Forms.Panel
-    Friend WithEvents lSplittor As System.Windows.Forms.Label
+    Friend WithEvents lHL As System.Windows.Forms.Label
     Friend WithEvents lTime As System.Windows.Forms.Label
     Friend WithEvents lEventP As System.Windows.Forms.Label
     Friend WithEvents lDate As System.Windows.Forms.Label

@@ -40,9 +40,9 @@ Partial Public Class Options
             ly.Text = LangText("years1")
             ' The caption is right-aligned to the panel's centre line. Its Width is only valid
             ' after AutoSize and Text are set, so those must come first. Row n sits below the
-            ' splitter: with lSplittor.Top 20, Height 1 and lTime.Height 15, row 0 is at 23 and
+            ' splitter: with lHL.Top 20, Height 1 and lTime.Height 15, row 0 is at 23 and
             ' row 1 at 40.
-            ly.Location = New Point((pEPreview.Width - 2) / 2 - ly.Width, lSplittor.Top + lSplittor.Height + 2 + (lTime.Height + 2) * n)
+            ly.Location = New Point((pEPreview.Width - 2) / 2 - ly.Width, lHL.Top + lHL.Height + 2 + (lTime.Height + 2) * n)
 
             Dim lyv As New Label
             lyv.Parent = pEPreview
@@ -62,7 +62,7 @@ Partial Public Class Options
             lm.Name = "llMo"
             lm.AutoSize = True
             lm.Text = LangText("month1")
-            lm.Location = New Point((pEPreview.Width - 2) / 2 - lm.Width, lSplittor.Top + lSplittor.Height + 2 + (lTime.Height + 2) * n)
+            lm.Location = New Point((pEPreview.Width - 2) / 2 - lm.Width, lHL.Top + lHL.Height + 2 + (lTime.Height + 2) * n)
 
             Dim lmv As New Label
             lmv.Parent = pEPreview
@@ -81,7 +81,7 @@ Partial Public Class Options
             lw.Name = "llW"
             lw.AutoSize = True
             lw.Text = LangText("weeks2")
-            lw.Location = New Point((pEPreview.Width - 2) / 2 - lw.Width, lSplittor.Top + lSplittor.Height + 2 + (lTime.Height + 2) * n)
+            lw.Location = New Point((pEPreview.Width - 2) / 2 - lw.Width, lHL.Top + lHL.Height + 2 + (lTime.Height + 2) * n)
 
             Dim lwv As New Label
             lwv.Parent = pEPreview
@@ -98,7 +98,7 @@ Partial Public Class Options
             ld.Name = "llD"
             ld.AutoSize = True
             ld.Text = LangText("days2")
-            ld.Location = New Point((pEPreview.Width - 2) / 2 - ld.Width, lSplittor.Top + lSplittor.Height + 2 + (lTime.Height + 2) * n)
+            ld.Location = New Point((pEPreview.Width - 2) / 2 - ld.Width, lHL.Top + lHL.Height + 2 + (lTime.Height + 2) * n)
 
             Dim ldv As New Label
             ldv.Parent = pEPreview
@@ -115,7 +115,7 @@ Partial Public Class Options
             lh.Name = "llH"
             lh.AutoSize = True
             lh.Text = LangText("hours2")
-            lh.Location = New Point((pEPreview.Width - 2) / 2 - lh.Width, lSplittor.Top + lSplittor.Height + 2 + (lTime.Height + 2) * n)
+            lh.Location = New Point((pEPreview.Width - 2) / 2 - lh.Width, lHL.Top + lHL.Height + 2 + (lTime.Height + 2) * n)
 
             Dim lhv As New Label
             lhv.Parent = pEPreview
@@ -132,7 +132,7 @@ Partial Public Class Options
             lmi.Name = "llMi"
             lmi.AutoSize = True
             lmi.Text = LangText("mins3")
-            lmi.Location = New Point((pEPreview.Width - 2) / 2 - lmi.Width, lSplittor.Top + lSplittor.Height + 2 + (lTime.Height + 2) * n)
+            lmi.Location = New Point((pEPreview.Width - 2) / 2 - lmi.Width, lHL.Top + lHL.Height + 2 + (lTime.Height + 2) * n)
 
             Dim lmiv As New Label
             lmiv.Parent = pEPreview
@@ -149,7 +149,7 @@ Partial Public Class Options
             ls.Name = "llS"
             ls.AutoSize = True
             ls.Text = LangText("secs1")
-            ls.Location = New Point((pEPreview.Width - 2) / 2 - ls.Width, lSplittor.Top + lSplittor.Height + 2 + (lTime.Height + 2) * n)
+            ls.Location = New Point((pEPreview.Width - 2) / 2 - ls.Width, lHL.Top + lHL.Height + 2 + (lTime.Height + 2) * n)
 
             Dim lsv As New Label
             lsv.Parent = pEPreview
@@ -169,7 +169,7 @@ Partial Public Class Options
         ' Everything in pEPreview beyond 5 controls is counted as generated rows, two labels per
         ' row. With 3 units checked there are 11 controls, so (11 - 5) / 2 = 3 rows. Adding a
         ' designer control to this panel skews the height.
-        pEPreview.Height = lSplittor.Top + lSplittor.Height + 2 + (lTime.Height + 2) * (pEPreview.Controls.Count - 5) / 2
+        pEPreview.Height = lHL.Top + lHL.Height + 2 + (lTime.Height + 2) * (pEPreview.Controls.Count - 5) / 2
         ' pE is never shorter than what is needed to show cbVL.
         pE.Height = pEPreview.Top + pEPreview.Height + 9 : If pE.Height < cbVL.Top + cbVL.Height + 9 Then pE.Height = cbVL.Top + cbVL.Height + 9
         ' Each element is placed below the one before it, so these lines must run in this order.
@@ -187,7 +187,7 @@ Partial Public Class Options
 
         ' This dispatches on the control name, so renaming cbHL or cbVL silently stops the toggle.
         Select Case CType(sender, Control).Name
-            Case "cbHL" : lSplittor.Visible = cbHL.Checked
+            Case "cbHL" : lHL.Visible = cbHL.Checked
             Case "cbVL" : lVL.Visible = cbVL.Checked
         End Select
     End Sub
@@ -245,13 +245,13 @@ Partial Public Class Options
         cbFNL.Text = "Segoe UI"
         nudFSL.Value = 9
         ' The sample labels passed as the sender are what this call receives.
-        PickColorLT(lC2, New EventArgs)
-        PickColorLT(lLBC1, New EventArgs)
+        PickColor(lC2, New EventArgs)
+        PickColor(lLBC1, New EventArgs)
 
         cbFNE.Text = "Segoe UI"
         nudFSE.Value = 10
-        PickColorLT(lETC2, New EventArgs)
-        PickColorLT(lEBC1, New EventArgs)
+        PickColor(lETC2, New EventArgs)
+        PickColor(lEBC1, New EventArgs)
 
         cbYears.Checked = True
         cbMonths.Checked = False

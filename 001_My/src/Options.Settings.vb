@@ -86,7 +86,7 @@ Partial Public Class Options
         pEPreview.Font = New Drawing.Font(ff, CInt(nudFSE.Value / 72 * 96), CType(IIf(ff.IsStyleAvailable(Drawing.FontStyle.Regular), Drawing.FontStyle.Regular, Drawing.FontStyle.Italic), Drawing.FontStyle), Drawing.GraphicsUnit.Pixel)
         lEventP.Font = New Drawing.Font(ff, CInt(nudFSE.Value / 72 * 96), Drawing.FontStyle.Bold, Drawing.GraphicsUnit.Pixel)
         ' Tokens are matched with both pipes, so "|H|" never matches inside "|HL|".
-        lSplittor.Visible = ms.e_display.Contains("|HL|")
+        lHL.Visible = ms.e_display.Contains("|HL|")
         lVL.Visible = ms.e_display.Contains("|VL|")
         ' Runs after the divider visibility is set, because it positions the dividers below the
         ' time label.
@@ -106,7 +106,7 @@ Partial Public Class Options
         End If
         pEPreview.ForeColor = Color.FromArgb(ms.e_tcolor)
         ' Both divider lines always take the event text colour.
-        lSplittor.BackColor = pEPreview.ForeColor
+        lHL.BackColor = pEPreview.ForeColor
         lVL.BackColor = pEPreview.ForeColor
         customExist = False
         For Each ctrl As Control In pEBColor.Controls
@@ -185,7 +185,7 @@ Partial Public Class Options
         Me.Close()                                     'save and close form
     End Sub
 
-    Private Sub bSC_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bSave.Click
+    Private Sub bSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bSave.Click
         If Not Declarer.startPath Like "*Debug" Then On Error Resume Next
         SaveSettings()                                 'save to configurations
     End Sub
@@ -195,7 +195,7 @@ Partial Public Class Options
     ''' preview. The custom swatches are named explicitly because their names do not fit the
     ''' prefixes.
     ''' </summary>
-    Private Sub PickColorLT(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lC14.Click, lC13.Click, lC12.Click, lC11.Click, lC10.Click, lC9.Click, lC8.Click, lLTCustColor.Click, lC7.Click, lC6.Click, lC5.Click, lC4.Click, lC3.Click, lC2.Click, lC1.Click, lLBC14.Click, lLBC13.Click, lLBC12.Click, lLBC11.Click, lLBC10.Click, lLBC9.Click, lLBC8.Click, lLBCustColor.Click, lLBC7.Click, lLBC6.Click, lLBC5.Click, lLBC4.Click, lLBC3.Click, lLBC2.Click, lLBC1.Click, lEBC14.Click, lETC14.Click, lEBC13.Click, lETC13.Click, lEBC12.Click, lETC12.Click, lEBC11.Click, lETC11.Click, lEBC10.Click, lEBC9.Click, lETC10.Click, lEBC8.Click, lETC9.Click, lEBCustColor.Click, lETC8.Click, lETCustColor.Click, lEBC7.Click, lEBC6.Click, lETC7.Click, lEBC5.Click, lETC6.Click, lEBC4.Click, lETC5.Click, lEBC3.Click, lETC4.Click, lEBC2.Click, lETC3.Click, lEBC1.Click, lETC2.Click, lETC1.Click
+    Private Sub PickColor(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lC14.Click, lC13.Click, lC12.Click, lC11.Click, lC10.Click, lC9.Click, lC8.Click, lLTCustColor.Click, lC7.Click, lC6.Click, lC5.Click, lC4.Click, lC3.Click, lC2.Click, lC1.Click, lLBC14.Click, lLBC13.Click, lLBC12.Click, lLBC11.Click, lLBC10.Click, lLBC9.Click, lLBC8.Click, lLBCustColor.Click, lLBC7.Click, lLBC6.Click, lLBC5.Click, lLBC4.Click, lLBC3.Click, lLBC2.Click, lLBC1.Click, lEBC14.Click, lETC14.Click, lEBC13.Click, lETC13.Click, lEBC12.Click, lETC12.Click, lEBC11.Click, lETC11.Click, lEBC10.Click, lEBC9.Click, lETC10.Click, lEBC8.Click, lETC9.Click, lEBCustColor.Click, lETC8.Click, lETCustColor.Click, lEBC7.Click, lEBC6.Click, lETC7.Click, lEBC5.Click, lETC6.Click, lEBC4.Click, lETC5.Click, lEBC3.Click, lETC4.Click, lEBC2.Click, lETC3.Click, lEBC1.Click, lETC2.Click, lETC1.Click
         If Not Declarer.startPath Like "*Debug" Then On Error Resume Next
         Dim c As Label = DirectCast(sender, Label)         'cast the caller
         Dim p As Panel = Nothing
@@ -213,7 +213,7 @@ Partial Public Class Options
             p = pETColor
             lETCustColor.BorderStyle = BorderStyle.None
             pEPreview.ForeColor = c.BackColor
-            lSplittor.BackColor = c.BackColor
+            lHL.BackColor = c.BackColor
             lVL.BackColor = c.BackColor
         ElseIf c.Name Like "lEBC*" OrElse c.Name = "lEBCustColor" Then
             p = pEBColor
@@ -249,7 +249,7 @@ Partial Public Class Options
                     p = pETColor
                     l = lETCustColor
                     pEPreview.ForeColor = cd.Color
-                    lSplittor.BackColor = cd.Color
+                    lHL.BackColor = cd.Color
                     lVL.BackColor = cd.Color
                 Case "llSelColorEB"
                     p = pEBColor
@@ -293,7 +293,7 @@ Partial Public Class Options
         lDate.Top = lEventP.Top + lEventP.Height + 2
         lTime.Left = CInt((pEPreview.Width - lTime.Width) / 2)
         lTime.Top = lDate.Top + lDate.Height + 2
-        lSplittor.Top = lTime.Top + lTime.Height + 2
+        lHL.Top = lTime.Top + lTime.Height + 2
         lVL.Top = lTime.Top + lTime.Height + 2
         'adjust the position of these labels on preview
         Dim ctlIndex As Integer = pEPreview.Controls.Count - 1
@@ -301,7 +301,7 @@ Partial Public Class Options
         ' centre, and row (i-5)/2 sits one time-label height plus 2 px lower per row. For example,
         ' width 202 puts a left label's right edge at x 100.
         For i As Integer = 5 To ctlIndex Step 2
-            pEPreview.Controls(i).Location = New Point(CInt((pEPreview.Width - 2) / 2 - pEPreview.Controls(i).Width), CInt(lSplittor.Top + lSplittor.Height + 2 + (lTime.Height + 2) * ((i - 5) / 2)))
+            pEPreview.Controls(i).Location = New Point(CInt((pEPreview.Width - 2) / 2 - pEPreview.Controls(i).Width), CInt(lHL.Top + lHL.Height + 2 + (lTime.Height + 2) * ((i - 5) / 2)))
         Next
         ' Must run after the first loop because each right-hand label reads its left partner's
         ' position, placing it 2 px to the right on the same row.

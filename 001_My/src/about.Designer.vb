@@ -29,7 +29,7 @@ Partial Class About
         Me.bOK = New System.Windows.Forms.Button()
         Me.lCopyright = New System.Windows.Forms.Label()
         Me.lVer = New System.Windows.Forms.Label()
-        Me.Label1 = New System.Windows.Forms.Label()
+        Me.lProduct = New System.Windows.Forms.Label()
         Me.pbProdLogo = New System.Windows.Forms.PictureBox()
         Me.tt = New System.Windows.Forms.ToolTip(Me.components)
         Me.llDonate = New System.Windows.Forms.LinkLabel()
@@ -48,7 +48,7 @@ Partial Class About
         Me.p.Controls.Add(Me.bOK)
         Me.p.Controls.Add(Me.lCopyright)
         Me.p.Controls.Add(Me.lVer)
-        Me.p.Controls.Add(Me.Label1)
+        Me.p.Controls.Add(Me.lProduct)
         Me.p.Controls.Add(Me.pbProdLogo)
         Me.p.Location = New System.Drawing.Point(9, 9)
         Me.p.Name = "p"
@@ -105,15 +105,15 @@ Partial Class About
         Me.lVer.TabIndex = 4
         Me.lVer.Text = "Version..."
         '
-        'Label1
+        'lProduct
         '
-        Me.Label1.AutoSize = True
-        Me.Label1.Font = New System.Drawing.Font("Segoe UI", 16.9!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Pixel)
-        Me.Label1.Location = New System.Drawing.Point(137, 9)
-        Me.Label1.Name = "Label1"
-        Me.Label1.Size = New System.Drawing.Size(155, 23)
-        Me.Label1.TabIndex = 3
-        Me.Label1.Text = "Date Time Counter"
+        Me.lProduct.AutoSize = True
+        Me.lProduct.Font = New System.Drawing.Font("Segoe UI", 16.9!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Pixel)
+        Me.lProduct.Location = New System.Drawing.Point(137, 9)
+        Me.lProduct.Name = "lProduct"
+        Me.lProduct.Size = New System.Drawing.Size(155, 23)
+        Me.lProduct.TabIndex = 3
+        Me.lProduct.Text = "Date Time Counter"
         '
         'pbProdLogo
         '
@@ -173,7 +173,7 @@ Partial Class About
     End Sub
     Friend WithEvents pbProdLogo As System.Windows.Forms.PictureBox
     Friend WithEvents p As System.Windows.Forms.Panel
-    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents lProduct As System.Windows.Forms.Label
     Friend WithEvents lVer As System.Windows.Forms.Label
     Friend WithEvents lCopyright As System.Windows.Forms.Label
     Friend WithEvents bOK As System.Windows.Forms.Button
