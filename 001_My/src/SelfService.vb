@@ -13,8 +13,8 @@ Friend Module SelfService
             ' Replies outside 3 to 9 characters are taken as a failed lookup, so a page returned
             ' in place of a version string shows the connection message.
             If netVersion.Length > 2 AndAlso netVersion.Length < 10 Then
-                ' Any version other than "9.0" counts as newer.
-                If netVersion <> "9.0" Then
+                ' Any version other than MAIN_VER counts as newer.
+                If netVersion <> MAIN_VER Then
                     If MsgBox(LangText("new_ver_found"), MsgBoxStyle.OkCancel + MsgBoxStyle.Question + MsgBoxStyle.MsgBoxSetForeground) = MsgBoxResult.Ok Then
                         OpenRes(My.Settings.u_updates)
                         OpenRes(My.Settings.u_installer)

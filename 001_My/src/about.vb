@@ -39,9 +39,9 @@ Public Class About
 
     Private Sub LoadLangText()
         If Not Declarer.startPath Like "*Debug" Then On Error Resume Next
-        Me.Text = LangText("about") + "Date Time Counter"
+        Me.Text = LangText("about") + EFN
         lMember.Text = LangText("ph_solution")
-        lVer.Text = LangText("version") + "9.0 (" + LangText("build") + "056)"
+        lVer.Text = LangText("version") + MAIN_VER + " (" + LangText("build") + BUILD_VER + ")"
         lCopyright.Text = LangText("copyright") + Declarer.copyright + " ZaldaNor Software Limited. " + LangText("rights")
         tt.SetToolTip(pbCompLogo, LangText("comp_home"))
         tt.SetToolTip(pbProdLogo, LangText("prod_home"))
