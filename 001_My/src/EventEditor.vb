@@ -84,7 +84,7 @@ Public Class EventEditor
         If lTC.Width > w Then w = lTC.Width
         If lBC.Width > w Then w = lBC.Width
         If lDisp.Width > w Then w = lDisp.Width
-        w += 9
+        w += BS
         lEvent.Left = w - lEvent.Width
         lDT.Left = w - lDT.Width
         lTooltip.Left = w - lTooltip.Width
@@ -92,7 +92,7 @@ Public Class EventEditor
         lTC.Left = w - lTC.Width
         lBC.Left = w - lBC.Width
         lDisp.Left = w - lDisp.Width
-        tbEvent.Left = w + 9
+        tbEvent.Left = w + BS
         dtpD.Left = tbEvent.Left
         tbTooltip.Left = tbEvent.Left
         cbFN.Left = tbEvent.Left
@@ -104,27 +104,27 @@ Public Class EventEditor
         cbSeconds.Left = tbEvent.Left
         cbHL.Left = tbEvent.Left
         cbVL.Left = tbEvent.Left
-        llSelColorFore.Left = tbEvent.Left + cbFN.Width + 9
+        llSelColorFore.Left = tbEvent.Left + cbFN.Width + BS
         llSelColorBack.Left = llSelColorFore.Left
-        lCustColorFore.Left = llSelColorFore.Left + llSelColorFore.Width + 9
+        lCustColorFore.Left = llSelColorFore.Left + llSelColorFore.Width + BS
         lCustColorBack.Left = lCustColorFore.Left
-        p.Width = lCustColorFore.Left + lCustColorFore.Width + 9
-        nudFS.Left = p.Width - 9 - nudFS.Width
-        lFS.Left = nudFS.Left - 9 - lFS.Width
-        dtpT.Left = p.Width - 9 - dtpT.Width
-        dtpD.Width = dtpT.Left - 9 - dtpD.Left
-        tbTooltip.Width = p.Width - 9 - tbTooltip.Left
-        tbEvent.Width = p.Width - 9 - tbEvent.Left
+        p.Width = lCustColorFore.Left + lCustColorFore.Width + BS
+        nudFS.Left = p.Width - BS - nudFS.Width
+        lFS.Left = nudFS.Left - BS - lFS.Width
+        dtpT.Left = p.Width - BS - dtpT.Width
+        dtpD.Width = dtpT.Left - BS - dtpD.Left
+        tbTooltip.Width = p.Width - BS - tbTooltip.Left
+        tbEvent.Width = p.Width - BS - tbEvent.Left
         w = cbYears.Width
         If cbWeeks.Width > w Then w = cbWeeks.Width
         If cbHours.Width > w Then w = cbHours.Width
         If cbSeconds.Width > w Then w = cbSeconds.Width
         If cbHL.Width > w Then w = cbHL.Width
         If cbVL.Width > w Then w = cbVL.Width
-        cbMonths.Left = cbYears.Left + w + 9
+        cbMonths.Left = cbYears.Left + w + BS
         cbDays.Left = cbMonths.Left
         cbMins.Left = cbMonths.Left
-        pEPreview.Left = p.Width - 9 - pEPreview.Width
+        pEPreview.Left = p.Width - BS - pEPreview.Width
         lPreview.Left = pEPreview.Left
         ' AutoSize is switched on only to measure the translated text, then switched off so the
         ' height stays 27.
@@ -141,10 +141,10 @@ Public Class EventEditor
         bCancel.AutoSize = False
         bCancel.Size = New Size(w, 27)
         ' p starts at x 9, so this lines up the button's right edge with p's right edge.
-        bCancel.Left = p.Width + 9 - bCancel.Width
-        bSC.Left = bCancel.Left - 9 - bSC.Width
-        bSA.Left = bSC.Left - 9 - bSA.Width
-        Me.ClientSize = New Size(bCancel.Left + bCancel.Width + 9, bCancel.Top + bCancel.Height + 9)
+        bCancel.Left = p.Width + BS - bCancel.Width
+        bSC.Left = bCancel.Left - BS - bSC.Width
+        bSA.Left = bSC.Left - BS - bSA.Width
+        Me.ClientSize = New Size(bCancel.Left + bCancel.Width + BS, bCancel.Top + bCancel.Height + BS)
     End Sub
 
     Private Function Save() As Boolean
@@ -531,14 +531,14 @@ Public Class EventEditor
         ' The height fits (Count - 5) / 2 rows below the splitter. For example, three units give
         ' 11 children and 3 rows of 17 px when lTime is 15 px tall.
         pEPreview.Height = lHL.Top + lHL.Height + 2 + (lTime.Height + 2) * (pEPreview.Controls.Count - 5) / 2
-        p.Height = pEPreview.Top + pEPreview.Height + 9
+        p.Height = pEPreview.Top + pEPreview.Height + BS
         ' The panel never ends above the last checkbox, even when the preview is short.
-        If p.Height < cbVL.Top + cbVL.Height + 9 Then p.Height = cbVL.Top + cbVL.Height + 9
-        bSet.Top = p.Top + p.Height + 9
+        If p.Height < cbVL.Top + cbVL.Height + BS Then p.Height = cbVL.Top + cbVL.Height + BS
+        bSet.Top = p.Top + p.Height + BS
         bSA.Top = bSet.Top
         bSC.Top = bSet.Top
         bCancel.Top = bSet.Top
-        Me.ClientSize = New Size(Me.ClientSize.Width, bCancel.Top + bCancel.Height + 9)
+        Me.ClientSize = New Size(Me.ClientSize.Width, bCancel.Top + bCancel.Height + BS)
     End Sub
 
     Private Sub PickColor(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lETC1.Click, lETC2.Click, lETC3.Click, lETC4.Click, lETC5.Click, lETC6.Click, lETC7.Click, lETC8.Click, lETC9.Click, lETC10.Click, lETC11.Click, lETC12.Click, lETC13.Click, lETC14.Click, lEBC1.Click, lEBC2.Click, lEBC3.Click, lEBC4.Click, lEBC5.Click, lEBC6.Click, lEBC7.Click, lEBC8.Click, lEBC9.Click, lEBC10.Click, lEBC11.Click, lEBC12.Click, lEBC13.Click, lEBC14.Click, lCustColorBack.Click, lCustColorFore.Click

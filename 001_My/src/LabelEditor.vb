@@ -85,7 +85,7 @@ Public Class LabelEditor
         If lPreviewL.Width > w1 Then w1 = lPreviewL.Width
         ' The caption column is as wide as the widest caption plus 9 px. Captions are
         ' right-aligned to it, and inputs start 9 px further on.
-        w1 += 9
+        w1 += BS
         '---------------------------------
         lText.Left = w1 - lText.Width
         lTooltip.Left = w1 - lTooltip.Width
@@ -93,24 +93,24 @@ Public Class LabelEditor
         lTextColor.Left = w1 - lTextColor.Width
         lBC.Left = w1 - lBC.Width
         lPreviewL.Left = w1 - lPreviewL.Width
-        tbText.Left = w1 + 9
+        tbText.Left = w1 + BS
         tbTooltip.Left = tbText.Left
         cbFNL.Left = tbText.Left
         pLTColor.Left = tbText.Left
         pLBColor.Left = tbText.Left
         lPreview.Left = tbText.Left
-        llSelColorLT.Left = cbFNL.Left + cbFNL.Width + 9
+        llSelColorLT.Left = cbFNL.Left + cbFNL.Width + BS
         llSelColorLB.Left = llSelColorLT.Left
-        lLTCustColor.Left = llSelColorLT.Left + llSelColorLT.Width + 9
+        lLTCustColor.Left = llSelColorLT.Left + llSelColorLT.Width + BS
         lLBCustColor.Left = lLTCustColor.Left
         ' The size box's right edge lines up with the custom colour swatches' right edge.
         nudFSL.Left = lLBCustColor.Left + lLBCustColor.Width - nudFSL.Width
-        lFS.Left = nudFSL.Left - 9 - lFS.Width
+        lFS.Left = nudFSL.Left - BS - lFS.Width
         ' The preview and both text boxes span from the input column to the swatches' right edge.
         lPreview.Width = lLBCustColor.Left + lLBCustColor.Width - lPreview.Left
         tbText.Width = lPreview.Width
         tbTooltip.Width = lPreview.Width
-        p.Width = tbTooltip.Left + tbTooltip.Width + 9
+        p.Width = tbTooltip.Left + tbTooltip.Width + BS
 
         REM ----save 
         bSave.AutoSize = True
@@ -127,11 +127,11 @@ Public Class LabelEditor
 
         ' Cancel's right edge matches the panel's right edge. The panel sits 9 px from the left,
         ' so both margins are 9 px.
-        bCancel.Left = p.Width + 9 - bCancel.Width
-        bSave.Left = bCancel.Left - 9 - bSave.Width
+        bCancel.Left = p.Width + BS - bCancel.Width
+        bSave.Left = bCancel.Left - BS - bSave.Width
 
         ' The window is sized to the buttons plus a 9 px margin on the right and bottom.
-        Me.ClientSize = New Size(bCancel.Left + bCancel.Width + 9, bCancel.Top + bCancel.Height + 9)
+        Me.ClientSize = New Size(bCancel.Left + bCancel.Width + BS, bCancel.Top + bCancel.Height + BS)
     End Sub
 
 #End Region

@@ -171,15 +171,15 @@ Partial Public Class Options
         ' designer control to this panel skews the height.
         pEPreview.Height = lHL.Top + lHL.Height + 2 + (lTime.Height + 2) * (pEPreview.Controls.Count - 5) / 2
         ' pE is never shorter than what is needed to show cbVL.
-        pE.Height = pEPreview.Top + pEPreview.Height + 9 : If pE.Height < cbVL.Top + cbVL.Height + 9 Then pE.Height = cbVL.Top + cbVL.Height + 9
+        pE.Height = pEPreview.Top + pEPreview.Height + BS : If pE.Height < cbVL.Top + cbVL.Height + BS Then pE.Height = cbVL.Top + cbVL.Height + BS
         ' Each element is placed below the one before it, so these lines must run in this order.
-        lCountsSettings.Top = pE.Top + pE.Height + 9
+        lCountsSettings.Top = pE.Top + pE.Height + BS
         pCS.Top = lCountsSettings.Top + lCountsSettings.Height
-        bReset.Top = pCS.Top + pCS.Height + 9
+        bReset.Top = pCS.Top + pCS.Height + BS
         bSave.Top = bReset.Top
         bCancel.Top = bReset.Top
 
-        ClientSize = New Size(ClientSize.Width, bCancel.Top + bCancel.Height + 9)
+        ClientSize = New Size(ClientSize.Width, bCancel.Top + bCancel.Height + BS)
     End Sub
 
     Private Sub Lines_CheckedChanged(sender As Object, e As EventArgs) Handles cbVL.CheckedChanged, cbHL.CheckedChanged
@@ -303,7 +303,7 @@ Partial Public Class Options
         If lDisp.Width > max Then max = lDisp.Width
         ' Captions are right-aligned to the widest caption plus 9. If the widest is 80, their
         ' right edges sit at 89 and the input column starts at 98.
-        max += 9
+        max += BS
 
         lFN.Left = max - lFN.Width
         lTextColor.Left = max - lTextColor.Width
@@ -314,7 +314,7 @@ Partial Public Class Options
         lBCE.Left = max - lBCE.Width
         lDisp.Left = max - lDisp.Width
 
-        cbFNL.Left = max + 9
+        cbFNL.Left = max + BS
         cbFNE.Left = cbFNL.Left
         pLTColor.Left = cbFNL.Left
         pETColor.Left = cbFNL.Left
@@ -333,12 +333,12 @@ Partial Public Class Options
         If llSelColorLB.Width > max Then max = llSelColorLB.Width
         ' This leaves room for the wider of lFS and the two colour links, so the column lines up
         ' whichever language is longest.
-        llSelColorLT.Left = cbFNL.Left + cbFNL.Width + 9 + (max - llSelColorLT.Width) + 9
+        llSelColorLT.Left = cbFNL.Left + cbFNL.Width + BS + (max - llSelColorLT.Width) + BS
         llSelColorET.Left = llSelColorLT.Left
         llSelColorLB.Left = llSelColorLT.Left
         llSelColorEB.Left = llSelColorLB.Left
 
-        lLTCustColor.Left = llSelColorLT.Left + llSelColorLT.Width + 9
+        lLTCustColor.Left = llSelColorLT.Left + llSelColorLT.Width + BS
         lETCustColor.Left = lLTCustColor.Left
         lLBCustColor.Left = lLTCustColor.Left
         lEBCustColor.Left = lLBCustColor.Left
@@ -347,11 +347,11 @@ Partial Public Class Options
         ' caption sits 9 px to the left of it.
         nudFSL.Left = lLBCustColor.Left + lLBCustColor.Width - nudFSL.Width
         nudFSE.Left = nudFSL.Left
-        lFS.Left = nudFSL.Left - 9 - lFS.Width
+        lFS.Left = nudFSL.Left - BS - lFS.Width
         lFSE.Left = lFS.Left
 
         lLPreview.Width = lLBCustColor.Left + lLBCustColor.Width - lLPreview.Left
-        lLabels.Width = lLPreview.Left + lLPreview.Width + 9
+        lLabels.Width = lLPreview.Left + lLPreview.Width + BS
         p.Width = lLabels.Width
 
         max = cbYears.Width
@@ -360,30 +360,30 @@ Partial Public Class Options
         If cbSeconds.Width > max Then max = cbSeconds.Width
         If cbHL.Width > max Then max = cbHL.Width
         If cbVL.Width > max Then max = cbVL.Width
-        cbMonths.Left = cbYears.Left + max + 9
+        cbMonths.Left = cbYears.Left + max + BS
         cbDays.Left = cbMonths.Left
         cbMins.Left = cbMonths.Left
         ' The preview panel keeps its designer width and is right-aligned with lEBCustColor.
         pEPreview.Left = lEBCustColor.Left + lEBCustColor.Width - pEPreview.Width
         lPreview.Left = pEPreview.Left
-        lEvents.Width = pEPreview.Left + pEPreview.Width + 9
+        lEvents.Width = pEPreview.Left + pEPreview.Width + BS
         pE.Width = lEvents.Width
         lCountsSettings.Width = pE.Width
         pCS.Width = pE.Width
 
         ' The precision boxes are chained left to right, each one placed after the previous
         ' control. Inserting a unit means adjusting every later line.
-        lYear.Left = lPre.Left + lPre.Width + 9
+        lYear.Left = lPre.Left + lPre.Width + BS
         nudY.Left = lYear.Left + lYear.Width + 2
-        lMonth.Left = nudY.Left + nudY.Width + 9
+        lMonth.Left = nudY.Left + nudY.Width + BS
         nudM.Left = lMonth.Left + lMonth.Width + 2
-        lWeek.Left = nudM.Left + nudM.Width + 9
+        lWeek.Left = nudM.Left + nudM.Width + BS
         nudW.Left = lWeek.Left + lWeek.Width + 2
-        lDay.Left = nudW.Left + nudW.Width + 9
+        lDay.Left = nudW.Left + nudW.Width + BS
         nudD.Left = lDay.Left + lDay.Width + 2
-        lHour.Left = nudD.Left + nudD.Width + 9
+        lHour.Left = nudD.Left + nudD.Width + BS
         nudH.Left = lHour.Left + lHour.Width + 2
-        lMin.Left = nudH.Left + nudH.Width + 9
+        lMin.Left = nudH.Left + nudH.Width + BS
         nudMi.Left = lMin.Left + lMin.Width + 2
         nudRef.Left = lRef.Left + lRef.Width + 2
 
@@ -393,15 +393,15 @@ Partial Public Class Options
         bReset.AutoSize = True : i = bReset.Width + 32 : bReset.AutoSize = False : bReset.Size = New Size(i, 27)
         bCancel.AutoSize = True : i = bCancel.Width + 32 : bCancel.AutoSize = False : bCancel.Size = New Size(i, 27)
 
-        bReset.Left = 9
+        bReset.Left = BS
         ' Cancel is right-aligned to pCS's right edge, Save sits 9 px to its left, and Reset is on
         ' the left side.
-        bCancel.Left = pCS.Width + 9 - bCancel.Width
-        bSave.Left = bCancel.Left - 9 - bSave.Width
+        bCancel.Left = pCS.Width + BS - bCancel.Width
+        bSave.Left = bCancel.Left - BS - bSave.Width
 
         ' The width follows Cancel's right edge. The height is recomputed again by AdjustHeight
         ' whenever rows change.
-        ClientSize = New Size(bCancel.Left + bCancel.Width + 9, bCancel.Top + bCancel.Height + 9)
+        ClientSize = New Size(bCancel.Left + bCancel.Width + BS, bCancel.Top + bCancel.Height + BS)
     End Sub
 
     ''' <summary>

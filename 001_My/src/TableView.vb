@@ -359,10 +359,10 @@ Public Class TableView
     Me.lFind.Size = New Size(bW, 32)
 
     'Re-align
-    Me.lExport.Left = Me.lDel.Left + Me.lDel.Width + 9
+    Me.lExport.Left = Me.lDel.Left + Me.lDel.Width + BS
     ' Buttons are chained left to right with 9-pixel gaps, so all of them must be sized before
     ' this.
-    Me.lFind.Left = Me.lExport.Left + Me.lExport.Width + 9
+    Me.lFind.Left = Me.lExport.Left + Me.lExport.Width + BS
   End Sub
   '===================COMMON=================== 
 
