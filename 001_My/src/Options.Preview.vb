@@ -51,7 +51,7 @@ Partial Public Class Options
             ' A year is taken as 365.25 days. The pattern is "#,0." plus one "#" per unit of nudY,
             ' so trailing zeros are dropped. For example, 86,400,000 s is 1000 days, and with nudY
             ' at 3 it shows "2.738".
-            lyv.Text = Format(sc / 3600 / 24 / 365.25, "#,0." & StrDup(CInt(nudY.Value), "#")).ToString
+            lyv.Text = Format(sc / 3600 / 24 / 365.25, "#,0." & StrDup(CInt(nudY.Value), "#"))
             lyv.Location = New Point(ly.Left + ly.Width + 2, ly.Top)
             n += 1
         End If
@@ -70,7 +70,7 @@ Partial Public Class Options
             lmv.AutoSize = True
             ' A month is 30.4375 days, which is 365.25 / 12. The same 1000 days with nudM at 2
             ' gives "32.85".
-            lmv.Text = Format(sc / 3600 / 24 / 30.4375, "#,0." & StrDup(CInt(nudM.Value), "#")).ToString
+            lmv.Text = Format(sc / 3600 / 24 / 30.4375, "#,0." & StrDup(CInt(nudM.Value), "#"))
             lmv.Location = New Point(lm.Left + lm.Width + 2, lm.Top)
             n += 1
         End If
@@ -87,7 +87,7 @@ Partial Public Class Options
             lwv.Parent = pEPreview
             lwv.Name = "llWV"
             lwv.AutoSize = True
-            lwv.Text = Format(sc / 3600 / 24 / 7, "#,0." & StrDup(CInt(nudW.Value), "#")).ToString
+            lwv.Text = Format(sc / 3600 / 24 / 7, "#,0." & StrDup(CInt(nudW.Value), "#"))
             lwv.Location = New Point(lw.Left + lw.Width + 2, lw.Top)
             n += 1
         End If
@@ -104,7 +104,7 @@ Partial Public Class Options
             ldv.Parent = pEPreview
             ldv.Name = "llDV"
             ldv.AutoSize = True
-            ldv.Text = Format(sc / 3600 / 24, "#,0." & StrDup(CInt(nudD.Value), "#")).ToString
+            ldv.Text = Format(sc / 3600 / 24, "#,0." & StrDup(CInt(nudD.Value), "#"))
             ldv.Location = New Point(ld.Left + ld.Width + 2, ld.Top)
             n += 1
         End If
@@ -121,7 +121,7 @@ Partial Public Class Options
             lhv.Parent = pEPreview
             lhv.Name = "llHV"
             lhv.AutoSize = True
-            lhv.Text = Format(sc / 3600, "#,0." & StrDup(CInt(nudH.Value), "#")).ToString
+            lhv.Text = Format(sc / 3600, "#,0." & StrDup(CInt(nudH.Value), "#"))
             lhv.Location = New Point(lh.Left + lh.Width + 2, lh.Top)
             n += 1
         End If
@@ -138,7 +138,7 @@ Partial Public Class Options
             lmiv.Parent = pEPreview
             lmiv.Name = "llMiV"
             lmiv.AutoSize = True
-            lmiv.Text = Format(sc / 60, "#,0." & StrDup(CInt(nudMi.Value), "#")).ToString
+            lmiv.Text = Format(sc / 60, "#,0." & StrDup(CInt(nudMi.Value), "#"))
             lmiv.Location = New Point(lmi.Left + lmi.Width + 2, lmi.Top)
             n += 1
         End If
@@ -156,7 +156,7 @@ Partial Public Class Options
             lsv.Name = "llSV"
             lsv.AutoSize = True
             ' Seconds are always whole and have no precision control.
-            lsv.Text = Format(sc, "#,0").ToString
+            lsv.Text = Format(sc, "#,0")
             lsv.Location = New Point(ls.Left + ls.Width + 2, ls.Top)
             n += 1
         End If
@@ -219,19 +219,19 @@ Partial Public Class Options
             ' is left unchanged.
             Select Case Item.Name
                 Case "llYV"
-                    Item.Text = Format(sc / 3600 / 24 / 365.25, "#,0." & StrDup(CInt(nudY.Value), "#")).ToString
+                    Item.Text = Format(sc / 3600 / 24 / 365.25, "#,0." & StrDup(CInt(nudY.Value), "#"))
                 Case "llMoV"
-                    Item.Text = Format(sc / 3600 / 24 / 30.4375, "#,0." & StrDup(CInt(nudM.Value), "#")).ToString
+                    Item.Text = Format(sc / 3600 / 24 / 30.4375, "#,0." & StrDup(CInt(nudM.Value), "#"))
                 Case "llWV"
-                    Item.Text = Format(sc / 3600 / 24 / 7, "#,0." & StrDup(CInt(nudW.Value), "#")).ToString
+                    Item.Text = Format(sc / 3600 / 24 / 7, "#,0." & StrDup(CInt(nudW.Value), "#"))
                 Case "llDV"
-                    Item.Text = Format(sc / 3600 / 24, "#,0." & StrDup(CInt(nudD.Value), "#")).ToString
+                    Item.Text = Format(sc / 3600 / 24, "#,0." & StrDup(CInt(nudD.Value), "#"))
                 Case "llHV"
-                    Item.Text = Format(sc / 3600, "#,0." & StrDup(CInt(nudH.Value), "#")).ToString
+                    Item.Text = Format(sc / 3600, "#,0." & StrDup(CInt(nudH.Value), "#"))
                 Case "llMiV"
-                    Item.Text = Format(sc / 60, "#,0." & StrDup(CInt(nudMi.Value), "#")).ToString
+                    Item.Text = Format(sc / 60, "#,0." & StrDup(CInt(nudMi.Value), "#"))
                 Case "llSV"
-                    Item.Text = Format(sc, "#,0").ToString
+                    Item.Text = Format(sc, "#,0")
             End Select
         Next
     End Sub

@@ -49,8 +49,7 @@ Partial Public Class Options
         ' Only the first palette swatch whose ARGB equals the saved colour is marked. If none
         ' matches, the saved colour goes to the custom swatch instead.
         For Each ctrl As Control In pLTColor.Controls
-            Dim srcColor As Color = ctrl.BackColor
-            If srcColor.ToArgb = ms.l_tcolor Then
+            If ctrl.BackColor.ToArgb = ms.l_tcolor Then
                 CType(ctrl, Label).BorderStyle = BorderStyle.Fixed3D
                 customExist = True
                 Exit For
@@ -63,8 +62,7 @@ Partial Public Class Options
         lLPreview.ForeColor = Color.FromArgb(ms.l_tcolor)
         customExist = False
         For Each ctrl As Control In pLBColor.Controls
-            Dim srcColor As Color = ctrl.BackColor
-            If srcColor.ToArgb = ms.l_bcolor Then
+            If ctrl.BackColor.ToArgb = ms.l_bcolor Then
                 CType(ctrl, Label).BorderStyle = BorderStyle.Fixed3D
                 customExist = True
                 Exit For
@@ -93,8 +91,7 @@ Partial Public Class Options
         AdjustEventPreview()
         customExist = False
         For Each ctrl As Control In pETColor.Controls
-            Dim srcColor As Color = ctrl.BackColor
-            If srcColor.ToArgb = ms.e_tcolor Then
+            If ctrl.BackColor.ToArgb = ms.e_tcolor Then
                 CType(ctrl, Label).BorderStyle = BorderStyle.Fixed3D
                 customExist = True
                 Exit For
@@ -110,8 +107,7 @@ Partial Public Class Options
         lVL.BackColor = pEPreview.ForeColor
         customExist = False
         For Each ctrl As Control In pEBColor.Controls
-            Dim srcColor As Color = ctrl.BackColor
-            If srcColor.ToArgb = ms.e_bcolor Then
+            If ctrl.BackColor.ToArgb = ms.e_bcolor Then
                 CType(ctrl, Label).BorderStyle = BorderStyle.Fixed3D
                 customExist = True
                 Exit For

@@ -22,27 +22,27 @@ Public Class SingleEvent
         For Each c As Control In p.Controls
             Select Case c.Name
                 Case "llYV"
-                    c.Text = Format((d / (60 * 60) / 24 / 365.25), "#,0." & StrDup(My.Settings.years, "#")).ToString
+                    c.Text = Format((d / (60 * 60) / 24 / 365.25), "#,0." & StrDup(My.Settings.years, "#"))
 
                 Case "llMoV"
                     ' 30.4375 is 365.25 / 12, an average month, so 2,629,800 seconds shows as 1
                     ' month.
-                    c.Text = Format((d / (60 * 60) / 24 / 30.4375), "#,0." & StrDup(My.Settings.months, "#")).ToString
+                    c.Text = Format((d / (60 * 60) / 24 / 30.4375), "#,0." & StrDup(My.Settings.months, "#"))
 
                 Case "llWV"
-                    c.Text = Format((d / (60 * 60) / 24 / 7), "#,0." & StrDup(My.Settings.weeks, "#")).ToString
+                    c.Text = Format((d / (60 * 60) / 24 / 7), "#,0." & StrDup(My.Settings.weeks, "#"))
 
                 Case "llDV"
-                    c.Text = Format((d / (60 * 60) / 24), "#,0." & StrDup(My.Settings.days, "#")).ToString
+                    c.Text = Format((d / (60 * 60) / 24), "#,0." & StrDup(My.Settings.days, "#"))
 
                 Case "llHV"
-                    c.Text = Format((d / (60 * 60)), "#,0." & StrDup(My.Settings.hours, "#")).ToString
+                    c.Text = Format((d / (60 * 60)), "#,0." & StrDup(My.Settings.hours, "#"))
 
                 Case "llMiV"
-                    c.Text = Format((d / (60)), "#,0." & StrDup(My.Settings.minutes, "#")).ToString
+                    c.Text = Format((d / (60)), "#,0." & StrDup(My.Settings.minutes, "#"))
 
                 Case "llSV"
-                    c.Text = Format(d, "#,0").ToString
+                    c.Text = Format(d, "#,0")
             End Select
         Next
     End Sub

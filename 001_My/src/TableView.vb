@@ -134,25 +134,25 @@ Public Class TableView
     End If
 
     'Set from seconds
-    l.SubItems(10).Text = Format(sec, "#,0").ToString
+    l.SubItems(10).Text = Format(sec, "#,0")
 
     'Set from minutes
-    l.SubItems(9).Text = Format(sec / (60), "#,0." & StrDup(My.Settings.minutes, "#")).ToString
+    l.SubItems(9).Text = Format(sec / (60), "#,0." & StrDup(My.Settings.minutes, "#"))
 
     'Set from hours
-    l.SubItems(8).Text = Format(sec / (60 * 60), "#,0." & StrDup(My.Settings.hours, "#")).ToString
+    l.SubItems(8).Text = Format(sec / (60 * 60), "#,0." & StrDup(My.Settings.hours, "#"))
 
     'Set from days
-    l.SubItems(7).Text = Format(sec / (60 * 60) / 24, "#,0." & StrDup(My.Settings.days, "#")).ToString
+    l.SubItems(7).Text = Format(sec / (60 * 60) / 24, "#,0." & StrDup(My.Settings.days, "#"))
 
     'Set from weeks
-    l.SubItems(6).Text = Format(sec / (60 * 60) / 24 / 7, "#,0." & StrDup(My.Settings.weeks, "#")).ToString
+    l.SubItems(6).Text = Format(sec / (60 * 60) / 24 / 7, "#,0." & StrDup(My.Settings.weeks, "#"))
 
     'Set from months
-    l.SubItems(5).Text = Format(sec / (60 * 60) / 24 / 30.4375, "#,0." & StrDup(My.Settings.months, "#")).ToString
+    l.SubItems(5).Text = Format(sec / (60 * 60) / 24 / 30.4375, "#,0." & StrDup(My.Settings.months, "#"))
 
     'Set from years
-    l.SubItems(4).Text = Format(sec / (60 * 60) / 24 / 365.25, "#,0." & StrDup(My.Settings.years, "#")).ToString
+    l.SubItems(4).Text = Format(sec / (60 * 60) / 24 / 365.25, "#,0." & StrDup(My.Settings.years, "#"))
   End Sub
 
   'Sorting
