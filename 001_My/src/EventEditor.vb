@@ -282,7 +282,7 @@ Public Class EventEditor
         Next
         ' These are absolute seconds between the chosen date plus time and now, so past and future
         ' events both count up from zero.
-        Dim i1 As Long = Math.Abs(DateDiff(DateInterval.Second, New Date(dtpD.Value.Year, dtpD.Value.Month, dtpD.Value.Day, dtpT.Value.Hour, dtpT.Value.Minute, dtpT.Value.Second), Now))
+        Dim sec As Long = Math.Abs(DateDiff(DateInterval.Second, New Date(dtpD.Value.Year, dtpD.Value.Month, dtpD.Value.Day, dtpT.Value.Hour, dtpT.Value.Minute, dtpT.Value.Second), Now))
         Dim counter As Integer
         If cbYears.Checked Then
             Dim l1Y As New Label
@@ -300,7 +300,7 @@ Public Class EventEditor
             l1YV.AutoSize = True
             ' Years use 365.25 days and months 30.4375 days (365.25 / 12). The number of optional
             ' decimals comes from the settings.
-            l1YV.Text = Format(i1 / 3600 / 24 / 365.25, "#,0." & StrDup(My.Settings.years, "#"))
+            l1YV.Text = Format(sec / 3600 / 24 / 365.25, "#,0." & StrDup(My.Settings.years, "#"))
             l1YV.Location = New Point(l1Y.Left + l1Y.Width + 2, l1Y.Top)
             tt.SetToolTip(l1Y, tbTooltip.Text)
             tt.SetToolTip(l1YV, tbTooltip.Text)
@@ -317,7 +317,7 @@ Public Class EventEditor
             l1MOV.Parent = pEPreview
             l1MOV.Name = "llMoV"
             l1MOV.AutoSize = True
-            l1MOV.Text = Format(i1 / 3600 / 24 / 30.4375, "#,0." & StrDup(My.Settings.months, "#"))
+            l1MOV.Text = Format(sec / 3600 / 24 / 30.4375, "#,0." & StrDup(My.Settings.months, "#"))
             l1MOV.Location = New Point(l1MO.Left + l1MO.Width + 2, l1MO.Top)
             tt.SetToolTip(l1MO, tbTooltip.Text)
             tt.SetToolTip(l1MOV, tbTooltip.Text)
@@ -334,7 +334,7 @@ Public Class EventEditor
             l1WV.Parent = pEPreview
             l1WV.Name = "llWV"
             l1WV.AutoSize = True
-            l1WV.Text = Format(i1 / 3600 / 24 / 7, "#,0." & StrDup(My.Settings.weeks, "#"))
+            l1WV.Text = Format(sec / 3600 / 24 / 7, "#,0." & StrDup(My.Settings.weeks, "#"))
             l1WV.Location = New Point(l1W.Left + l1W.Width + 2, l1W.Top)
             tt.SetToolTip(l1W, tbTooltip.Text)
             tt.SetToolTip(l1WV, tbTooltip.Text)
@@ -352,7 +352,7 @@ Public Class EventEditor
             l1DV.Name = "llDV"
             l1DV.AutoSize = True
             ' For example, 90,000 seconds with two day decimals shows 1.04 days.
-            l1DV.Text = Format(i1 / 3600 / 24, "#,0." & StrDup(My.Settings.days, "#"))
+            l1DV.Text = Format(sec / 3600 / 24, "#,0." & StrDup(My.Settings.days, "#"))
             l1DV.Location = New Point(l1D.Left + l1D.Width + 2, l1D.Top)
             tt.SetToolTip(l1D, tbTooltip.Text)
             tt.SetToolTip(l1DV, tbTooltip.Text)
@@ -369,7 +369,7 @@ Public Class EventEditor
             l1HV.Parent = pEPreview
             l1HV.Name = "llHV"
             l1HV.AutoSize = True
-            l1HV.Text = Format(i1 / 3600, "#,0." & StrDup(My.Settings.hours, "#"))
+            l1HV.Text = Format(sec / 3600, "#,0." & StrDup(My.Settings.hours, "#"))
             l1HV.Location = New Point(l1H.Left + l1H.Width + 2, l1H.Top)
             tt.SetToolTip(l1H, tbTooltip.Text)
             tt.SetToolTip(l1HV, tbTooltip.Text)
@@ -386,7 +386,7 @@ Public Class EventEditor
             l1MiV.Parent = pEPreview
             l1MiV.Name = "llMiV"
             l1MiV.AutoSize = True
-            l1MiV.Text = Format(i1 / 60, "#,0." & StrDup(My.Settings.minutes, "#"))
+            l1MiV.Text = Format(sec / 60, "#,0." & StrDup(My.Settings.minutes, "#"))
             l1MiV.Location = New Point(l1Mi.Left + l1Mi.Width + 2, l1Mi.Top)
             tt.SetToolTip(l1Mi, tbTooltip.Text)
             tt.SetToolTip(l1MiV, tbTooltip.Text)
@@ -403,7 +403,7 @@ Public Class EventEditor
             l1SV.Parent = pEPreview
             l1SV.Name = "llSV"
             l1SV.AutoSize = True
-            l1SV.Text = Format(i1, "#,0")
+            l1SV.Text = Format(sec, "#,0")
             l1SV.Location = New Point(l1S.Left + l1S.Width + 2, l1S.Top)
             tt.SetToolTip(l1S, tbTooltip.Text)
             tt.SetToolTip(l1SV, tbTooltip.Text)
@@ -414,23 +414,23 @@ Public Class EventEditor
 
     Private Sub t_Tick(ByVal sender As Object, ByVal e As System.EventArgs) Handles t.Tick
         If Not startPath Like "*Debug" Then On Error Resume Next
-        Dim i2 As Long = Math.Abs(DateDiff(DateInterval.Second, New Date(dtpD.Value.Year, dtpD.Value.Month, dtpD.Value.Day, dtpT.Value.Hour, dtpT.Value.Minute, dtpT.Value.Second), Now))
+        Dim sec As Long = Math.Abs(DateDiff(DateInterval.Second, New Date(dtpD.Value.Year, dtpD.Value.Month, dtpD.Value.Day, dtpT.Value.Hour, dtpT.Value.Minute, dtpT.Value.Second), Now))
         For Each c1 As Control In pEPreview.Controls
             Select Case c1.Name
                 Case "llYV"
-                    c1.Text = Format(i2 / 3600 / 24 / 365.25, "#,0." & StrDup(My.Settings.years, "#"))
+                    c1.Text = Format(sec / 3600 / 24 / 365.25, "#,0." & StrDup(My.Settings.years, "#"))
                 Case "llMoV"
-                    c1.Text = Format(i2 / 3600 / 24 / 30.4375, "#,0." & StrDup(My.Settings.months, "#"))
+                    c1.Text = Format(sec / 3600 / 24 / 30.4375, "#,0." & StrDup(My.Settings.months, "#"))
                 Case "llWV"
-                    c1.Text = Format(i2 / 3600 / 24 / 7, "#,0." & StrDup(My.Settings.weeks, "#"))
+                    c1.Text = Format(sec / 3600 / 24 / 7, "#,0." & StrDup(My.Settings.weeks, "#"))
                 Case "llDV"
-                    c1.Text = Format(i2 / 3600 / 24, "#,0." & StrDup(My.Settings.days, "#"))
+                    c1.Text = Format(sec / 3600 / 24, "#,0." & StrDup(My.Settings.days, "#"))
                 Case "llHV"
-                    c1.Text = Format(i2 / 3600, "#,0." & StrDup(My.Settings.hours, "#"))
+                    c1.Text = Format(sec / 3600, "#,0." & StrDup(My.Settings.hours, "#"))
                 Case "llMiV"
-                    c1.Text = Format(i2 / 60, "#,0." & StrDup(My.Settings.minutes, "#"))
+                    c1.Text = Format(sec / 60, "#,0." & StrDup(My.Settings.minutes, "#"))
                 Case "llSV"
-                    c1.Text = Format(i2, "#,0")
+                    c1.Text = Format(sec, "#,0")
             End Select
         Next
     End Sub

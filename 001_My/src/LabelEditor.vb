@@ -260,13 +260,13 @@ Public Class LabelEditor
         End If
 
         REM setta font name_t_size e style di default
-        Dim odt As My.MySettings = My.Settings
+        Dim ms As My.MySettings = My.Settings
 
         REM carica i parametri predefiniti dell'applicazione
         '----------------------------------------------------
-        cbFNL.Text = odt.l_fn
+        cbFNL.Text = ms.l_fn
         ' l_fs must lie between 1 and 72, nudFSL's range, or the assignment throws.
-        nudFSL.Value = odt.l_fs
+        nudFSL.Value = ms.l_fs
 
         REM setta i font nel preview
         '-----------------------------------------------------------
@@ -287,7 +287,7 @@ Public Class LabelEditor
         For Each ctrls In pLTColor.Controls
             ' l_tcolor and l_bcolor hold ARGB integers, compared the same way they are written on
             ' save.
-            If ctrls.BackColor.ToArgb = odt.l_tcolor Then
+            If ctrls.BackColor.ToArgb = ms.l_tcolor Then
                 CType(ctrls, Label).BorderStyle = BorderStyle.Fixed3D
                 found = True
                 Exit For
@@ -297,19 +297,19 @@ Public Class LabelEditor
         REM se non l'ha trovato lo carica nel controllo apposito
         '-----------------------------------------------------------------
         If found = False Then
-            lLTCustColor.BackColor = Color.FromArgb(odt.l_tcolor)
+            lLTCustColor.BackColor = Color.FromArgb(ms.l_tcolor)
             lLTCustColor.BorderStyle = BorderStyle.Fixed3D
         End If
         '------------------------------------------------------------------        
         REM carica il text color di default
         '-------------------------------------------------
-        lPreview.ForeColor = Color.FromArgb(odt.l_tcolor)
+        lPreview.ForeColor = Color.FromArgb(ms.l_tcolor)
 
         REM cerca il back color
         found = False
 
         For Each ctrls In pLBColor.Controls
-            If ctrls.BackColor.ToArgb = odt.l_bcolor Then
+            If ctrls.BackColor.ToArgb = ms.l_bcolor Then
                 CType(ctrls, Label).BorderStyle = BorderStyle.Fixed3D
                 found = True
                 Exit For
@@ -319,16 +319,16 @@ Public Class LabelEditor
         REM se non l'ha trovato lo carica nel controllo apposito
         '-----------------------------------------------------------------
         If found = False Then
-            lLBCustColor.BackColor = Color.FromArgb(odt.l_bcolor)
+            lLBCustColor.BackColor = Color.FromArgb(ms.l_bcolor)
             lLBCustColor.BorderStyle = BorderStyle.Fixed3D
         End If
         '------------------------------------------------------------------
 
         REM carica il back color di default
         '-------------------------------------------------
-        lPreview.BackColor = Color.FromArgb(odt.l_bcolor)
+        lPreview.BackColor = Color.FromArgb(ms.l_bcolor)
 
-        odt = Nothing
+        ms = Nothing
 
     End Sub
 
