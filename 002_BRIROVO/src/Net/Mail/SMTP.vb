@@ -1,7 +1,5 @@
 Imports System.IO
 Imports System.Text
-Imports BRIROVO.Utility.TString
-Imports BRIROVO.Utility.TInterfaceControl
 Imports BRIROVO.Utility.TDateTime
 Imports BRIROVO.Utility.General
 Imports Microsoft.VisualBasic.FileIO
@@ -272,7 +270,7 @@ Public Class SMTP
         Dim bodyContent As String = String.Empty
         Dim sstart As Integer
         Dim send As Integer
-        Dim Coll As New Collection
+        Dim innerResources As New Collection
         Dim bookmark As Integer
         Dim sBackGround As String = String.Empty
         Dim sBackSound As String = String.Empty
@@ -434,8 +432,8 @@ jumpfrom:
             RaiseEvent Progress(5, "Processing inner resources...")
 
             ' Each local <img src="..."> gets a value of cid:TNMSINNERRESOURCESnn, where nn is a
-            ' zero-based index in two digits, and its file goes into Coll. The third local image
-            ' becomes TNMSINNERRESOURCES02.
+            ' zero-based index in two digits, and its file goes into innerResources. The third
+            ' local image becomes TNMSINNERRESOURCES02.
             bookmark = 0
             bodyContent = ""
             Do
@@ -489,7 +487,7 @@ jumpfrom:
                 If sstart < 1 Then
                     Exit Do
                 End If
-                Coll.Add(New IO.FileInfo(New System.Uri(Mid(theMail.Body, 1, sstart - 1)).LocalPath))
+                innerResources.Add(New IO.FileInfo(New System.Uri(Mid(theMail.Body, 1, sstart - 1)).LocalPath))
                 theMail.Body = Mid(theMail.Body, sstart + 1)
                 bookmark += 1
 30:
@@ -581,18 +579,18 @@ jumptext:
 
             ' Collection indexes start at 1, so bookmark - 1 below gives back the zero-based
             ' number written into the body.
-            For bookmark = 1 To Coll.Count()
+            For bookmark = 1 To innerResources.Count()
                 SendData(vbCrLf)
                 SendData("--====0000ZALVINIA.Net.Mail.SMTPSeparator====" & vbCrLf)
-                SendData("Content-Type: application/octet-stream; name=" & Chr(34) & CType(Coll.Item(bookmark), IO.FileInfo).Name & Chr(34) & vbCrLf)
-                SendData("Content-Disposition: inline; filename=" & Chr(34) & CType(Coll.Item(bookmark), IO.FileInfo).Name & Chr(34) & vbCrLf)
+                SendData("Content-Type: application/octet-stream; name=" & Chr(34) & CType(innerResources.Item(bookmark), IO.FileInfo).Name & Chr(34) & vbCrLf)
+                SendData("Content-Disposition: inline; filename=" & Chr(34) & CType(innerResources.Item(bookmark), IO.FileInfo).Name & Chr(34) & vbCrLf)
                 SendData("Content-Transfer-Encoding: base64" & vbCrLf)
                 SendData("Content-ID: <TNMSINNERRESOURCES" & Format(bookmark - 1, "00") & ">" & vbCrLf)
                 SendData(vbCrLf)
                 ' A missing file still gets a part, holding placeholder text, so its cid reference
                 ' points at something.
-                If FileIO.FileSystem.FileExists(CType(Coll.Item(bookmark), IO.FileInfo).FullName()) Then
-                    SendData(Convert.ToBase64String(System.IO.File.ReadAllBytes(CType(Coll.Item(bookmark), IO.FileInfo).FullName()), Base64FormattingOptions.InsertLineBreaks))
+                If FileIO.FileSystem.FileExists(CType(innerResources.Item(bookmark), IO.FileInfo).FullName()) Then
+                    SendData(Convert.ToBase64String(System.IO.File.ReadAllBytes(CType(innerResources.Item(bookmark), IO.FileInfo).FullName()), Base64FormattingOptions.InsertLineBreaks))
                 Else
                     SendData(Convert.ToBase64String(Encoding.UTF8.GetBytes("Lost Picture!")))
                 End If
@@ -604,8 +602,8 @@ jumptext:
             If FileIO.FileSystem.FileExists(sBackGround) Then
                 SendData(vbCrLf)
                 SendData("--====0000ZALVINIA.Net.Mail.SMTPSeparator====" & vbCrLf)
-                SendData("Content-Type: application/octet-stream; name=" & Chr(34) & CType(New IO.FileInfo(New System.Uri(sBackGround).LocalPath()), IO.FileInfo).Name & Chr(34) & vbCrLf)
-                SendData("Content-Disposition: inline; filename=" & Chr(34) & CType(New IO.FileInfo(New System.Uri(sBackGround).LocalPath()), IO.FileInfo).Name & Chr(34) & vbCrLf)
+                SendData("Content-Type: application/octet-stream; name=" & Chr(34) & New IO.FileInfo(New System.Uri(sBackGround).LocalPath()).Name & Chr(34) & vbCrLf)
+                SendData("Content-Disposition: inline; filename=" & Chr(34) & New IO.FileInfo(New System.Uri(sBackGround).LocalPath()).Name & Chr(34) & vbCrLf)
                 SendData("Content-Transfer-Encoding: base64" & vbCrLf)
                 SendData("Content-ID: <TNMSBACKGROUNDPICTURE>" & vbCrLf)
                 SendData(vbCrLf)
@@ -618,8 +616,8 @@ jumptext:
             If FileIO.FileSystem.FileExists(sBackSound) Then
                 SendData(vbCrLf)
                 SendData("--====0000ZALVINIA.Net.Mail.SMTPSeparator====" & vbCrLf)
-                SendData("Content-Type: application/octet-stream; name=" & Chr(34) & CType(New IO.FileInfo(New System.Uri(sBackSound).LocalPath()), IO.FileInfo).Name & Chr(34) & vbCrLf)
-                SendData("Content-Disposition: inline; filename=" & Chr(34) & CType(New IO.FileInfo(New System.Uri(sBackSound).LocalPath()), IO.FileInfo).Name & Chr(34) & vbCrLf)
+                SendData("Content-Type: application/octet-stream; name=" & Chr(34) & New IO.FileInfo(New System.Uri(sBackSound).LocalPath()).Name & Chr(34) & vbCrLf)
+                SendData("Content-Disposition: inline; filename=" & Chr(34) & New IO.FileInfo(New System.Uri(sBackSound).LocalPath()).Name & Chr(34) & vbCrLf)
                 SendData("Content-Transfer-Encoding: base64" & vbCrLf)
                 SendData("Content-ID: <TNMSBACKGROUNDSOUND>" & vbCrLf)
                 SendData(vbCrLf)
@@ -755,10 +753,10 @@ jumptext:
     ''' result.
     ''' </summary>
     Public Function TestLogon() As Boolean
-        Dim blBoolean As Boolean = StartSession()
+        Dim loggedOn As Boolean = StartSession()
         QuitSession()
         Disconnect()
-        Return blBoolean
+        Return loggedOn
     End Function
     ''' <summary>
     ''' The certificate is accepted only when there are no policy errors. A self-signed certificate
