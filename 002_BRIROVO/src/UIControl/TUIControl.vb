@@ -190,17 +190,17 @@ Namespace UIControl
             ' Images are added in CheckedState order: unchecked, checked, mixed.
             StateImageList = New ImageList
 
-            For imageIndex As Integer = 0 To 2
+            For imageIndex As Integer = CheckedState.UnChecked To CheckedState.Mixed
                 Dim b As New Bitmap(16, 16)
                 Dim g As Graphics = Graphics.FromImage(b)
 
                 Select Case imageIndex
 
-                    Case 0
+                    Case CheckedState.UnChecked
                         CheckBoxRenderer.DrawCheckBox(g, New Point(0, 1), CheckBoxState.UncheckedNormal)
-                    Case 1
+                    Case CheckedState.Checked
                         CheckBoxRenderer.DrawCheckBox(g, New Point(0, 1), CheckBoxState.CheckedNormal)
-                    Case 2
+                    Case CheckedState.Mixed
                         CheckBoxRenderer.DrawCheckBox(g, New Point(0, 1), CheckBoxState.MixedNormal)
 
                 End Select
@@ -219,7 +219,7 @@ Namespace UIControl
             IgnoreClickAction += 1
             ' Gives every node without a state image the unchecked image, without triggering
             ' propagation.
-            UpdateChildState(Me.Nodes, 0, False, True)
+            UpdateChildState(Me.Nodes, CheckedState.UnChecked, False, True)
             IgnoreClickAction -= 1
 
 
@@ -232,7 +232,7 @@ Namespace UIControl
                 IgnoreClickAction += 1
                 ' A direct toggle always leaves the node fully checked or unchecked, clearing a
                 ' mixed image.
-                e.Node.StateImageIndex = If(e.Node.Checked, 1, 0)
+                e.Node.StateImageIndex = If(e.Node.Checked, CheckedState.Checked, CheckedState.UnChecked)
 
                 ' Children follow the node first, then ancestors are recomputed.
                 UpdateChildState(e.Node.Nodes, e.Node.StateImageIndex, e.Node.Checked, False)
@@ -259,7 +259,7 @@ Namespace UIControl
         Protected Sub UpdateChildState(ByVal Nodes As TreeNodeCollection, ByVal StateImageIndex As Integer, ByVal Checked As Boolean, ByVal ChangeUninitialisedNodesOnly As Boolean)
             For Each tn As TreeNode In Nodes
                 ' Recursion only descends below nodes this call changed.
-                If Not ChangeUninitialisedNodesOnly OrElse tn.StateImageIndex = -1 Then
+                If Not ChangeUninitialisedNodesOnly OrElse tn.StateImageIndex = CheckedState.UnInitialised Then
                     tn.StateImageIndex = StateImageIndex
                     tn.Checked = Checked
 
@@ -279,11 +279,11 @@ Namespace UIControl
         ''' node mixed too. Climbing stops at the first ancestor whose image index did not change.
         ''' </summary>
         Protected Sub UpdateParentState(ByVal tn As TreeNode)
-            Dim tnWasMixedState As Integer
+            Dim oldStateImageIndex As Integer
             Dim numChecked As Integer
 
             If tn IsNot Nothing Then
-                tnWasMixedState = tn.StateImageIndex
+                oldStateImageIndex = tn.StateImageIndex
 
                 For Each childTreeNode As TreeNode In tn.Nodes
                     If childTreeNode.Checked Then
@@ -311,7 +311,7 @@ Namespace UIControl
                 End Select
 
 
-                If tnWasMixedState <> tn.StateImageIndex Then
+                If oldStateImageIndex <> tn.StateImageIndex Then
                     UpdateParentState(tn.Parent)
 
                 End If
