@@ -137,7 +137,7 @@ Public Class LibraryTests
                 Directory.CreateDirectory(Path.Combine(d, s))
             Next
             File.WriteAllLines(Path.Combine(d, "conf/user-dirs.dirs"), {"# user dirs", "XDG_DESKTOP_DIR=""" & d & "/desk""", "XDG_DOWNLOAD_DIR=""" & d & "/dl""", "XDG_VIDEOS_DIR=""" & d & "/vid"""})
-            Dim desk As String = TFile.GetSpecialFolder(TFile.SpecialFolder.CommanDesktop)
+            Dim desk As String = TFile.GetSpecialFolder(TFile.SpecialFolder.CommonDesktop)
             Assert.Equal(Path.Combine(d, "desk"), desk)
             Assert.Equal(Path.Combine(d, "dl"), TFile.GetSpecialFolder(TFile.SpecialFolder.MyDownloads))
             Assert.Equal(Path.Combine(d, "vid"), TFile.GetSpecialFolder(TFile.SpecialFolder.MyVideos))

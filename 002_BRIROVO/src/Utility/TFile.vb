@@ -24,7 +24,7 @@ Public Class TFile
         CommonStartMenu = &H16
         MyVideos = &HE
         MyDownloads = &H2612
-        CommanDesktop = 25
+        CommonDesktop = 25
     End Enum
     Private Structure SHFILEINFO
         Public hIcon As IntPtr
@@ -144,8 +144,8 @@ Public Class TFile
                 res = shell.NameSpace(SpecialFolder.MyVideos).Self.Path.ToString
             Case SpecialFolder.MyDownloads
                 res = shell.NameSpace("shell:Downloads").Self.Path.ToString
-            Case SpecialFolder.CommanDesktop
-                res = shell.NameSpace(SpecialFolder.CommanDesktop).Self.Path.ToString
+            Case SpecialFolder.CommonDesktop
+                res = shell.NameSpace(SpecialFolder.CommonDesktop).Self.Path.ToString
         End Select
         shell = Nothing
         Return res
