@@ -53,8 +53,6 @@ Public Class TDateTime
     Public Shared Function GetWeekdayOrdinal(dat As Date) As String
         On Error Resume Next
         Dim ws As Integer = Weekday(dat, FirstDayOfWeek.Sunday), dim1 As Integer = Date.DaysInMonth(Year(dat), Month(dat))
-        ws = Weekday(dat, FirstDayOfWeek.Sunday)
-        dim1 = Date.DaysInMonth(Year(dat), Month(dat))
         Dim tot As Integer = 0, seq As Integer = 0
         For i As Integer = 1 To dim1
             If ws = Weekday(DateSerial(Year(dat), Month(dat), i), FirstDayOfWeek.Sunday) Then
