@@ -29,7 +29,7 @@ Partial Public Class Options
 
         Dim sc As Long
         ' The absolute value makes a date in the future count up the same way as one in the past.
-        sc = Math.Abs(DateDiff(DateInterval.Second, _d, Now))
+        sc = Math.Abs(DateDiff(DateInterval.Second, _previewDate, Now))
 
         Dim n As Integer
         If cbYears.Checked Then
@@ -212,7 +212,7 @@ Partial Public Class Options
         If Not Declarer.startPath Like "*Debug" Then On Error Resume Next
 
         Dim sc As Long
-        sc = Math.Abs(DateDiff(DateInterval.Second, _d, Now))
+        sc = Math.Abs(DateDiff(DateInterval.Second, _previewDate, Now))
 
         For Each Item As Control In pEPreview.Controls
             ' These names must match the ones given in DispElements. A label with any other name
@@ -408,7 +408,7 @@ Partial Public Class Options
     ''' This is evaluated once when the form is constructed, as a fixed offset back from that
     ''' moment, and is not updated afterwards.
     ''' </summary>
-    Dim _d As DateTime = Now.AddHours(-131420)
+    Dim _previewDate As DateTime = Now.AddHours(-131420)
     Sub New()
         ' Этот вызов является обязательным для конструктора.
         InitializeComponent()

@@ -28,8 +28,8 @@ Partial Public Class Options
             cbFNE.Items.Add(f.Name)
         Next
         ifc.Dispose()
-        lDate.Text = Format(_d, "D")                   'display the date
-        lTime.Text = Format(_d, "T")                   'display the time
+        lDate.Text = Format(_previewDate, "D")                   'display the date
+        lTime.Text = Format(_previewDate, "T")                   'display the time
         LoadSettings()
     End Sub
 
